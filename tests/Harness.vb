@@ -1,0 +1,148 @@
+Imports System.Diagnostics
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' The forms run on one thread with a message loop, as in the program, so their default instances,
+' timers and modal dialogs live there; a test waits on its own thread.
+Friend Module Ui
+    Private Host As Control
+
+    Private Sub Start()
+        If Host IsNot Nothing Then Return
+        Dim ready As New ManualResetEvent(False)
+        Dim loopThread As New Thread(Sub()
+                                         Host = New Control()
+                                         Host.CreateControl()
+                                         ready.Set()
+                                         Application.Run()
+                                     End Sub) With {.IsBackground = True}
+        loopThread.SetApartmentState(ApartmentState.STA)
+        loopThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    Friend Function [Get](Of T)(read As Func(Of T)) As T
+        Start()
+        Dim result As T
+        Dim failure As Exception = Nothing
+        Host.Invoke(New MethodInvoker(Sub()
+                                          Try
+                                              result = read()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub))
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+        Return result
+    End Function
+
+    Friend Sub Run(action As Action)
+        [Get](Function()
+                  action()
+                  Return True
+              End Function)
+    End Sub
+
+    Friend Sub WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 30)
+        Dim deadline = Date.Now.AddSeconds(seconds)
+        Do Until [Get](condition)
+            If Date.Now > deadline Then Throw New TimeoutException("The window never reached the state the test waits for.")
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ' Closes every window, puts the options back to their defaults and opens the main window anew.
+    Friend Function Fresh() As Form1
+        Return [Get](Function()
+                         For Each open In Application.OpenForms.Cast(Of Form).ToList()
+                             open.Close()
+                         Next
+                         My.Settings.Reset()
+                         Media.BesideProgram()
+                         My.Forms.Form1.Show()
+                         Return My.Forms.Form1
+                     End Function)
+    End Function
+
+    ' Clicks a button while a timer answers its file dialogs with these names, in turn, and closes
+    ' each message box, keeping its text.
+    Friend Function Click(button As Button, ParamArray answers() As String) As List(Of String)
+        Dim messages As New List(Of String)
+        Dim queue As New Queue(Of String)(answers)
+        Run(Sub()
+                Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
+                AddHandler timer.Tick, Sub() Answer(queue, messages)
+                timer.Start()
+                button.PerformClick()
+                timer.Dispose()
+            End Sub)
+        Return messages
+    End Function
+
+    Private Sub Answer(queue As Queue(Of String), messages As List(Of String))
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each open In Application.OpenForms.Cast(Of Form).ToList()
+            Dim kind = open.GetType()
+            If kind.Name = "MessageBoxForm" Then
+                messages.Add(CStr(kind.GetField("msgbox_text", flags).GetValue(open)))
+                open.Close()
+            ElseIf kind.Name = "DialogForm" AndAlso open.Visible AndAlso queue.Count > 0 Then
+                Dim dialog = kind.GetField("owner", flags)?.GetValue(open)
+                Dim names = open.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown AndAlso box.GetType() Is GetType(ComboBox))
+                names.Text = queue.Dequeue()
+                open.Controls.OfType(Of Button)().First(Function(b) b.Text = "&Open" OrElse b.Text = "&Save" OrElse b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+            End If
+        Next
+    End Sub
+End Module
+
+' Media for the tests, made with ffmpeg at run time.
+Friend Module Media
+    Friend ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "film_crop_tests")
+
+    ' A test pattern film with a tone unless told otherwise.
+    Friend Function Film(name As String, seconds As Integer, Optional width As Integer = 320, Optional height As Integer = 240,
+                         Optional fps As Integer = 30, Optional sound As Boolean = True) As String
+        Dim audio = If(sound, $" -f lavfi -i sine=frequency=440:duration={seconds} -c:a aac", "")
+        Return Make(name, $"-f lavfi -i testsrc=duration={seconds}:size={width}x{height}:rate={fps}{audio} -c:v libx264 -pix_fmt yuv420p")
+    End Function
+
+    Friend Function Sound(name As String, seconds As Integer) As String
+        Return Make(name, $"-f lavfi -i sine=frequency=660:duration={seconds}")
+    End Function
+
+    Private Function Make(name As String, arguments As String) As String
+        Directory.CreateDirectory(Folder)
+        Dim file = Path.Combine(Folder, name)
+        If Not IO.File.Exists(file) Then Tool("ffmpeg", $"-v error -y {arguments} ""{file}""")
+        Return file
+    End Function
+
+    ' What ffprobe says of a file: "duration=…", "width=…", "codec_type=…" lines.
+    Friend Function Probe(file As String) As String
+        Return Tool("ffprobe", $"-v error -show_entries format=duration:stream=codec_type,codec_name,width,height,r_frame_rate -of default=nw=1 ""{file}""")
+    End Function
+
+    Friend Function Seconds(file As String) As Double
+        Dim line = Probe(file).Split(ControlChars.Lf).First(Function(l) l.StartsWith("duration="))
+        Return Val(line.Substring(9))
+    End Function
+
+    Private Function Tool(program As String, arguments As String) As String
+        Using p = Process.Start(New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim output = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            Return output
+        End Using
+    End Function
+
+    ' What the program finds beside itself: its manifest, and ffmpeg.exe, which is Debian's ffmpeg.
+    Friend Sub BesideProgram()
+        Dim manifest = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Film_Crop.exe.manifest")
+        If Not IO.File.Exists(Application.ExecutablePath & ".manifest") Then IO.File.Copy(manifest, Application.ExecutablePath & ".manifest")
+        Dim ffmpeg = Path.Combine(Application.StartupPath, "ffmpeg.exe")
+        If Not IO.File.Exists(ffmpeg) Then Tool("ln", $"-s /usr/bin/ffmpeg ""{ffmpeg}""")
+    End Sub
+End Module
