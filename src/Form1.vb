@@ -151,8 +151,8 @@ Public Class Form1
             BrightnessBar.Value = 0
             SaturationBar.Value = 0
 
-            ' Stored with the trailing backslash.
-            My.Settings.LastFolder = Strings.Left(FileText.Text, InStrRev(FileText.Text, "\"))
+            ' Stored with the trailing separator.
+            My.Settings.LastFolder = Strings.Left(FileText.Text, InStrRev(FileText.Text, Path.DirectorySeparatorChar))
             My.Settings.Save()
             Update_Videotime()
             SizeAdjust()
@@ -210,7 +210,7 @@ Public Class Form1
       ' convert file to fpngs, then output to new video file in temp folder.
       Dim AudioFileName As String
       Dim TmpPath As String = Path.GetTempPath()
-      Dim FileName As String = Mid$(FileText.Text, InStrRev(FileText.Text, "\") + 1)
+      Dim FileName As String = Mid$(FileText.Text, InStrRev(FileText.Text, Path.DirectorySeparatorChar) + 1)
 
       If MyPlayer.Media.GetName(MediaName.FileNameWithoutExtension) <> "" Then
          ' User must supply filename to save as & verify save of file.
@@ -227,7 +227,7 @@ Public Class Form1
             Exit Sub
          End If
 
-         My.Settings.LastSaveFolder = Strings.Left(SaveFileDialog1.FileName, InStrRev(SaveFileDialog1.FileName, "\"))
+         My.Settings.LastSaveFolder = Strings.Left(SaveFileDialog1.FileName, InStrRev(SaveFileDialog1.FileName, Path.DirectorySeparatorChar))
          My.Settings.Save()
          AudioFileName = SaveFileDialog1.FileName
          Dim FFMpegPath As String

@@ -30,7 +30,7 @@ Public Class Form2
             InFile = ""
             For Each InFile In OpenFileDialog1.FileNames
                 Cursor = Cursors.WaitCursor
-                FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, "\")))
+                FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
                 CreateLabel(InFile)
 
             Next
@@ -38,8 +38,8 @@ Public Class Form2
             'Force flooring down to add all
             Panel1.ScrollControlIntoView(Panel1.Controls.Item(Panel1.Controls.Count - 1))
 
-            ' The folder of the first selected file is saved, including the trailing backslash.
-            My.Settings.LastFolder = Microsoft.VisualBasic.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, "\"))
+            ' The folder of the first selected file is saved, including the trailing separator.
+            My.Settings.LastFolder = Microsoft.VisualBasic.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, IO.Path.DirectorySeparatorChar))
             My.Settings.Save()
 
         End If
@@ -109,7 +109,7 @@ Public Class Form2
         GetLength = "00:00"
 
         FoldObj = New Shell32.Shell
-        FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, "\")))
+        FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
 
         ' Detail columns are found by their header text. An index that is not matched stays 0, and
         ' Name is only recorded if it comes before Length.
@@ -124,7 +124,7 @@ Public Class Form2
             End If
         Next
 
-        InFileOnly = Mid(InFile, InStrRev(InFile, "\") + 1)
+        InFileOnly = Mid(InFile, InStrRev(InFile, IO.Path.DirectorySeparatorChar) + 1)
         For Each f In FileFldr.Items()
             If FileFldr.GetDetailsOf(f, FileName) = InFileOnly Then
                 GetLength = FileFldr.GetDetailsOf(f, FileLength)
@@ -163,7 +163,7 @@ Public Class Form2
             SaveFileDialog1.InitialDirectory = My.Settings.LastFolder
             If SaveFileDialog1.ShowDialog <> DialogResult.Cancel And SaveFileDialog1.FileName <> "" Then
                 OutFile = SaveFileDialog1.FileName
-                My.Settings.LastFolder = Microsoft.VisualBasic.Left(OutFile, InStrRev(OutFile, "\"))
+                My.Settings.LastFolder = Microsoft.VisualBasic.Left(OutFile, InStrRev(OutFile, IO.Path.DirectorySeparatorChar))
                 My.Settings.Save()
 
                 'e.g. fmpeg.exe -f concat -i input.txt - c copy output.mp4
@@ -181,9 +181,9 @@ Public Class Form2
 
                 'Loop through panel and get names of text files
                 For Each CombineLable In Panel1.Controls
-                    ' Only name labels contain a backslash, so length labels are skipped. Files
+                    ' Only name labels contain a path separator, so length labels are skipped. Files
                     ' are listed in panel order, which is the join order.
-                    If InStr(CombineLable.Text, "\") Then
+                    If InStr(CombineLable.Text, IO.Path.DirectorySeparatorChar) Then
                         ' In the concat list, each single quote is closed, escaped and reopened so
                         ' paths containing quotes stay intact.
                         Dim text As String = "file '" & CombineLable.Text.Replace("'", "'\''") & "'"
@@ -385,7 +385,7 @@ Public Class Form2
             Cursor = Cursors.WaitCursor
             ' Must be a video file
             If InStrRev(InFile, ".") > 0 AndAlso InStr(".mp4,.avi,.m4v,.mkv,.mov,.mpeg,.mpg,.wmv", Mid(LCase(InFile), InStrRev(InFile, "."))) Then
-                FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, "\")))
+                FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
                 CreateLabel(InFile)
             End If
 

@@ -45,7 +45,7 @@ Public Class Form3
             For Each FilePath In OpenFileDialog1.FileNames
                 TempString = FilePath
                 Me.Cursor = Cursors.WaitCursor
-                objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, "\")))
+                objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, Path.DirectorySeparatorChar)))
                 CreateLabel(FilePath)
             Next
             ' The last file picked is loaded for preview.
@@ -53,7 +53,7 @@ Public Class Form3
             Panel1.ScrollControlIntoView(Panel1.Controls(Panel1.Controls.Count - 1))
 
             ' The folder comes from the first selected file.
-            My.Settings.LastAudioFolder = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, "\"))
+            My.Settings.LastAudioFolder = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, Path.DirectorySeparatorChar))
             My.Settings.Save()
         End If
         UpdateAudioTime()
@@ -108,7 +108,7 @@ Public Class Form3
         ' Kept when no item matches. UpdateAudioTime passes this text to TimeSpan.Parse.
         GetLength = "00:00"
 
-        objFolder = objShell.NameSpace(Mid(InFile, 1, InStrRev(InFile, "\")))
+        objFolder = objShell.NameSpace(Mid(InFile, 1, InStrRev(InFile, Path.DirectorySeparatorChar)))
 
         ' Searches the first 35 Shell detail column headers by their English text. The loop stops
         ' at "Length", so "Name" is only found if its column comes before it.
@@ -124,7 +124,7 @@ Public Class Form3
                 Exit For
             End If
         Next counter
-        FoundNameLength = Mid(InFile, InStrRev(InFile, "\") + 1)
+        FoundNameLength = Mid(InFile, InStrRev(InFile, Path.DirectorySeparatorChar) + 1)
 
         For Each item In objFolder.Items
             If objFolder.GetDetailsOf(item, ColumnNumber) = FoundNameLength Then
@@ -223,7 +223,7 @@ Public Class Form3
             If SaveFileDialog1.ShowDialog() <> DialogResult.Cancel And SaveFileDialog1.FileName <> "" Then
                 Me.Cursor = Cursors.WaitCursor
                 OutFile = SaveFileDialog1.FileName
-                My.Settings.LastAudioFolder = Strings.Left(OutFile, InStrRev(OutFile, "\"))
+                My.Settings.LastAudioFolder = Strings.Left(OutFile, InStrRev(OutFile, Path.DirectorySeparatorChar))
                 My.Settings.Save()
                 'create content lines for file input
                 On Error Resume Next
@@ -243,9 +243,9 @@ Public Class Form3
                         Exit Sub
                     End If
 
-                    ' Only path labels contain a backslash, so length labels are skipped. A single
+                    ' Only path labels contain a path separator, so length labels are skipped. A single
                     ' quote is written as '\'' to fit the FFmpeg concat list quoting.
-                    If InStr(ctl.Text, "\") Then
+                    If InStr(ctl.Text, Path.DirectorySeparatorChar) Then
                         ctl = "file '" & ctl.Text.Replace("'", "'\''") & "'"
                         sqw2.WriteLine(ctl)
                     End If
@@ -490,7 +490,7 @@ Public Class Form3
             Me.Cursor = Cursors.WaitCursor
             ' Accepts the same extensions as the open dialog filter.
             If InStrRev(FilePath, ".") > 0 AndAlso InStr(".mp3,.wav,.wma,.avi", Mid(LCase(FilePath), InStrRev(FilePath, "."))) <> 0 Then
-                objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, "\")))
+                objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, Path.DirectorySeparatorChar)))
                 CreateLabel(FilePath)
             End If
         Next

@@ -54,12 +54,13 @@ Friend Module Ui
     End Sub
 
     ' Closes every window, puts the options back to their defaults and opens the main window anew.
-    Friend Function Fresh() As Form1
+    Friend Function Fresh(Optional options As Action = Nothing) As Form1
         Return [Get](Function()
                          For Each open In Application.OpenForms.Cast(Of Form).ToList()
                              open.Close()
                          Next
                          My.Settings.Reset()
+                         options?.Invoke()
                          Media.BesideProgram()
                          My.Forms.Form1.Show()
                          Return My.Forms.Form1
@@ -79,6 +80,18 @@ Friend Module Ui
                 timer.Dispose()
             End Sub)
         Return messages
+    End Function
+
+    ' Clicks a row's label with this mouse button, as the label's Click event reports it.
+    Friend Sub Press(row As Label, button As MouseButtons)
+        Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).
+                Invoke(row, {New MouseEventArgs(button, 1, 5, 5, 0)}))
+    End Sub
+
+    ' The texts of a list window's rows, name and length, in row order.
+    Friend Function Rows(panel As Panel) As String()
+        Return [Get](Function() panel.Controls.Cast(Of Control).OrderBy(Function(c) c.Top * 2 + If(c.Left > 5, 1, 0)).
+                         Select(Function(c) If(c.Left > 5, c.Text, Path.GetFileName(c.Text))).ToArray())
     End Function
 
     Private Sub Answer(queue As Queue(Of String), messages As List(Of String))

@@ -4,11 +4,98 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub StartShowsTheManifestVersionAndRestoresOptions()
-        Dim window = Ui.Fresh()
+        Dim window = Ui.Fresh(Sub()
+                                  My.Settings.ChangeFPS = True
+                                  My.Settings.NewFPS = "16"
+                                  My.Settings.ResText = "720"
+                              End Sub)
         Dim manifest As New XmlDocument
         manifest.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Film_Crop.exe.manifest"))
         Dim version = manifest.DocumentElement.FirstChild.Attributes("version").Value
         Assert.Equal("Film_Crop " & version, Ui.Get(Function() window.Text))
+        Assert.True(Ui.Get(Function() window.ChangeFilmSpeedCheckBox.Checked))
+        Assert.Equal("16", Ui.Get(Function() window.NewFilmSpeedText.Text))
+        Assert.True(Ui.Get(Function() window.RB720.Checked))
+    End Sub
+
+    <Fact>
+    Public Sub CloseSavesTheOptions()
+        Dim window = Ui.Fresh()
+        Ui.Run(Sub()
+                   window.PadCheckBox.Checked = True
+                   window.NewOutFPSText.Text = "25"
+                   window.RB480.Checked = True
+                   window.Close()
+                   My.Settings.Reload()
+               End Sub)
+        Assert.True(My.Settings.Pad16x9)
+        Assert.Equal("25", My.Settings.NewOutFPS)
+        Assert.Equal("480", My.Settings.ResText)
+    End Sub
+
+    <Fact>
+    Public Sub OpeningAFilmFillsItsFactsAndANonMediaFileLeavesThemEmpty()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("open.mp4", 2, 320, 240, 25))
+        Assert.Equal({"25", "320", "240"}, Ui.Get(Function() {window.FileFPSText.Text, window.FileWText.Text, window.FileHText.Text}))
+        Assert.True(Ui.Get(Function() window.SetStart.Visible AndAlso window.AddAudio.Visible AndAlso window.RemoveAudio.Visible))
+
+        Dim text = Path.Combine(Media.Folder, "notes.txt")
+        File.WriteAllText(text, "not a film")
+        Ui.Click(window.LocFileButton, text)
+        Assert.Equal({"", "", ""}, Ui.Get(Function() {window.FileFPSText.Text, window.FileWText.Text, window.FileHText.Text}))
+    End Sub
+
+    <Fact>
+    Public Sub DraggingTheEdgesCropsInSourcePixels()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("crop.mp4", 2, 640, 480))
+        Dim scale = Ui.Get(Function()
+                               window.Splitter1.SplitPosition = 100
+                               window.Splitter3.SplitPosition = 50
+                               Return 640 / window.PictureBox1.Width
+                           End Function)
+        Dim left = CInt(Math.Ceiling(100 * scale))
+        Dim top = CInt(Math.Ceiling(50 * scale))
+        Assert.Equal({left, top, ((640 - left) \ 2) * 2, ((480 - top) \ 2) * 2},
+                     Ui.Get(Function() {CInt(window.XText.Text), CInt(window.YText.Text), CInt(window.WidthText.Text), CInt(window.HeightText.Text)}))
+    End Sub
+
+    <Fact>
+    Public Sub PlayingMovesTheTimeAndTheBrightnessBarShowsTenths()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
+        Ui.Click(window.Play)
+        Ui.WaitFor(Function() window.VideoTime.Text = "00:00:01 / 00:00:05")
+        Ui.Run(Sub() window.BrightnessBar.Value = 50)
+        Assert.Equal("5", Ui.Get(Function() window.BrightnessTextBox.Text))
+        Assert.Equal(0.5, Ui.Get(Function() window.MyPlayer.Video.Brightness))
+    End Sub
+
+    <Fact>
+    Public Sub SetStartAndSetEndTrimTheTotalTime()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
+        Ui.Run(Sub() window.MyPlayer.Position.Current = TimeSpan.FromSeconds(2))
+        Ui.Click(window.SetStart)
+        Ui.Run(Sub() window.MyPlayer.Position.Current = TimeSpan.FromSeconds(4.5))
+        Ui.Click(window.SetEnd)
+        Ui.Run(Sub() window.MyPlayer.Position.FromStart = TimeSpan.Zero)
+        Ui.Click(window.Play)
+        Ui.WaitFor(Function() window.VideoTime.Text.EndsWith(" / 00:00:02"))
+        Assert.Equal({"Reset Start", "Reset End"}, Ui.Get(Function() {window.SetStart.Text, window.SetEnd.Text}))
+    End Sub
+
+    <Fact>
+    Public Sub ChangingTheFilmSpeedScalesTheRateAndTheTimes()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
+        Ui.Run(Sub()
+                   window.NewFilmSpeedText.Text = "15"
+                   window.ChangeFilmSpeedCheckBox.Checked = True
+               End Sub)
+        Assert.Equal(0.5, Ui.Get(Function() window.MyPlayer.Speed.Rate))
+        Assert.Equal("00:00:00 / 00:00:11", Ui.Get(Function() window.VideoTime.Text))
     End Sub
 
 End Class

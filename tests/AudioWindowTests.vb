@@ -1,0 +1,43 @@
+Public Class AudioWindowTests
+
+    Private Function OpenWithTwoSounds(window As Form1) As Form3
+        Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
+        Ui.Click(window.AddAudio)
+        Dim audio = Ui.Get(Function() My.Forms.Form3)
+        Ui.Click(audio.AddFilesButton, Media.Sound("one.mp3", 3))
+        Ui.Click(audio.AddFilesButton, Media.Sound("two.mp3", 2))
+        Return audio
+    End Function
+
+    <Fact>
+    Public Sub AddedFilesAreListedWithTheTotalAndTheLastIsLoaded()
+        Dim audio = OpenWithTwoSounds(Ui.Fresh())
+        Assert.Equal({"one.mp3", "00:00:03", "two.mp3", "00:00:02"}, Ui.Rows(audio.Panel1))
+        Assert.Equal({"Total Audio Duration: 00:00:05", "Video Duration: 00:00:05", Media.Sound("two.mp3", 2)},
+                     Ui.Get(Function() {audio.AudioDuration.Text, audio.VideoDuration.Text, audio.AudioFile.Text}))
+    End Sub
+
+    <Fact>
+    Public Sub LeftClickLoadsARowAndPlayPlaysIt()
+        Dim audio = OpenWithTwoSounds(Ui.Fresh())
+        Dim first = Ui.Get(Function() audio.Panel1.Controls(0))
+        Ui.Press(first, MouseButtons.Left)
+        Assert.Equal(Media.Sound("one.mp3", 3), Ui.Get(Function() audio.AudioFile.Text))
+        Ui.Click(audio.Play)
+        Ui.WaitFor(Function() audio.VideoTime.Text = "00:00:01 / 00:00:03")
+    End Sub
+
+    <Fact>
+    Public Sub RowsMoveAndDeleteAndTheTotalFollows()
+        Dim audio = OpenWithTwoSounds(Ui.Fresh())
+        Dim first = Ui.Get(Function() audio.Panel1.Controls(0))
+        Ui.Press(first, MouseButtons.Right)
+        Ui.Run(Sub() audio.MoveDown.PerformClick())
+        Assert.Equal({"two.mp3", "00:00:02", "one.mp3", "00:00:03"}, Ui.Rows(audio.Panel1))
+        Ui.Press(first, MouseButtons.Right)
+        Ui.Run(Sub() audio.Delete.PerformClick())
+        Assert.Equal({"one.mp3", "00:00:03"}, Ui.Rows(audio.Panel1))
+        Assert.Equal("Total Audio Duration: 00:00:03", Ui.Get(Function() audio.AudioDuration.Text))
+    End Sub
+
+End Class
