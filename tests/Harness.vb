@@ -94,18 +94,22 @@ Friend Module Ui
                          Select(Function(c) If(c.Left > 5, c.Text, Path.GetFileName(c.Text))).ToArray())
     End Function
 
+    ' Clicked once the timer's tick is over, so that a dialog the click opens gets its own ticks.
+    Private Sub Later(button As Button)
+        button.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
+    End Sub
+
     Private Sub Answer(queue As Queue(Of String), messages As List(Of String))
         Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
         For Each open In Application.OpenForms.Cast(Of Form).ToList()
             Dim kind = open.GetType()
             If kind.Name = "MessageBoxForm" Then
                 messages.Add(CStr(kind.GetField("msgbox_text", flags).GetValue(open)))
-                open.Close()
+                Later(CType(kind.GetField("buttons", flags).GetValue(open), Button())(0))
             ElseIf kind.Name = "DialogForm" AndAlso open.Visible AndAlso queue.Count > 0 Then
-                Dim dialog = kind.GetField("owner", flags)?.GetValue(open)
                 Dim names = open.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown AndAlso box.GetType() Is GetType(ComboBox))
                 names.Text = queue.Dequeue()
-                open.Controls.OfType(Of Button)().First(Function(b) b.Text = "&Open" OrElse b.Text = "&Save" OrElse b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                Later(open.Controls.OfType(Of Button)().First(Function(b) b.Text = "&Open" OrElse b.Text = "&Save" OrElse b.Text = "Open" OrElse b.Text = "Save"))
             End If
         Next
     End Sub
@@ -114,6 +118,14 @@ End Module
 ' Media for the tests, made with ffmpeg at run time.
 Friend Module Media
     Friend ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "film_crop_tests")
+
+    ' A new name in the test folder, for a file the program writes.
+    Friend Function Output(name As String) As String
+        Directory.CreateDirectory(Folder)
+        Dim file = Path.Combine(Folder, name)
+        IO.File.Delete(file)
+        Return file
+    End Function
 
     ' A test pattern film with a tone unless told otherwise.
     Friend Function Film(name As String, seconds As Integer, Optional width As Integer = 320, Optional height As Integer = 240,
@@ -138,9 +150,13 @@ Friend Module Media
         Return Tool("ffprobe", $"-v error -show_entries format=duration:stream=codec_type,codec_name,width,height,r_frame_rate -of default=nw=1 ""{file}""")
     End Function
 
+    ' The first value of a key in what Probe says.
+    Friend Function Value(facts As String, key As String) As Double
+        Return Val(facts.Split(ControlChars.Lf).First(Function(l) l.StartsWith(key & "=")).Substring(key.Length + 1))
+    End Function
+
     Friend Function Seconds(file As String) As Double
-        Dim line = Probe(file).Split(ControlChars.Lf).First(Function(l) l.StartsWith("duration="))
-        Return Val(line.Substring(9))
+        Return Value(Probe(file), "duration")
     End Function
 
     Private Function Tool(program As String, arguments As String) As String
