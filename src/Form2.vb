@@ -157,7 +157,8 @@ Public Class Form2
         Dim TempPath = IO.Path.GetTempPath
         Dim CombineLable As Label
 
-        If Panel1.Controls.Count > 1 Then
+        ' Each row is two labels, so two rows are four controls.
+        If Panel1.Controls.Count > 3 Then
             Dim CombineInput As System.IO.StreamWriter
 
             SaveFileDialog1.InitialDirectory = My.Settings.LastFolder

@@ -217,7 +217,8 @@ Public Class Form3
 
         Dim temp = Path.GetTempPath()
 
-        If Panel1.Controls.Count > 1 Then
+        ' Each row is two labels, so two rows are four controls.
+        If Panel1.Controls.Count > 3 Then
             Dim Contents As String
             SaveFileDialog1.InitialDirectory = My.Settings.LastAudioFolder
             If SaveFileDialog1.ShowDialog() <> DialogResult.Cancel And SaveFileDialog1.FileName <> "" Then

@@ -40,4 +40,22 @@ Public Class AudioWindowTests
         Assert.Equal("Total Audio Duration: 00:00:03", Ui.Get(Function() audio.AudioDuration.Text))
     End Sub
 
+    <Fact>
+    Public Sub CombiningAddsTheJoinedFileAsALoadedRowAndRefusesAnInputName()
+        Dim audio = OpenWithTwoSounds(Ui.Fresh())
+        Dim joined = Media.Output("joined.mp3")
+        Assert.Empty(Ui.Click(audio.CombineFilesButton, joined))
+        Ui.WaitFor(Function() audio.Panel1.Controls.Count = 6, 120)
+        Assert.Equal({"joined.mp3", "00:00:05"}, Ui.Rows(audio.Panel1).Skip(4))
+        Assert.Equal(joined, Ui.Get(Function() audio.AudioFile.Text))
+
+        Assert.Contains("Output file can not have the same name as an input file.", Ui.Click(audio.CombineFilesButton, joined))
+
+        Ui.Press(Ui.Get(Function() audio.Panel1.Controls(2)), MouseButtons.Right)
+        Ui.Run(Sub() audio.Delete.PerformClick())
+        Ui.Press(Ui.Get(Function() audio.Panel1.Controls(2)), MouseButtons.Right)
+        Ui.Run(Sub() audio.Delete.PerformClick())
+        Assert.Equal({"There must be 2 or more files selected."}, Ui.Click(audio.CombineFilesButton, Media.Output("alone.mp3")))
+    End Sub
+
 End Class

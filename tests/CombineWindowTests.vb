@@ -31,4 +31,22 @@ Public Class CombineWindowTests
         Assert.Equal({"clip2.mp4", "00:00:02", "clip1.mp4", "00:00:01"}, Ui.Rows(combine.Panel1))
     End Sub
 
+    <Fact>
+    Public Sub CombiningJoinsTheClipsInRowOrderAndOneRowGivesAMessage()
+        Dim combine = OpenWithThreeClips()
+        Dim joining = Ui.Get(Function() combine.CombineProcess)
+        Dim joined = Media.Output("joined.mp4")
+        Assert.Empty(Ui.Click(combine.CombineButton, joined))
+        Ui.WaitFor(Function() joining.HasExited, 120)
+        Assert.InRange(Media.Seconds(joined), 5.9, 6.2)
+        Assert.Equal({1, 2, 3}.Select(Function(n) $"file '{Media.Film($"clip{n}.mp4", n)}'"),
+                     File.ReadAllLines(Path.Combine(Path.GetTempPath(), "TempFileCombine.txt")))
+        Assert.False(Ui.Get(Function() combine.Visible))
+
+        Ui.Click(Ui.Fresh().CombineFiles)
+        combine = Ui.Get(Function() My.Forms.Form2)
+        Ui.Click(combine.AddFileButton, Media.Film("clip1.mp4", 1))
+        Assert.Equal({"There must be 2 or more files selected."}, Ui.Click(combine.CombineButton, Media.Output("alone.mp4")))
+    End Sub
+
 End Class
