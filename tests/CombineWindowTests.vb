@@ -4,9 +4,7 @@ Public Class CombineWindowTests
         Dim window = Ui.Fresh()
         Ui.Click(window.CombineFiles)
         Dim combine = Ui.Get(Function() My.Forms.Form2)
-        For Each length In {1, 2, 3}
-            Ui.Click(combine.AddFileButton, Media.Film($"clip{length}.mp4", length))
-        Next
+        Ui.Click(combine.AddFileButton, String.Join(" ", {1, 2, 3}.Select(Function(n) $"""{Media.Film($"clip{n}.mp4", n)}""")))
         Return combine
     End Function
 
