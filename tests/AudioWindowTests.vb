@@ -18,6 +18,16 @@ Public Class AudioWindowTests
     End Sub
 
     <Fact>
+    Public Sub DroppedAudioFilesAreListedAndOthersLeftOut()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
+        Ui.Click(window.AddAudio)
+        Dim audio = Ui.Get(Function() My.Forms.Form3)
+        Ui.Drop(audio.Panel1, Media.Film("clip2.mp4", 2), Media.Sound("two.mp3", 2))
+        Assert.Equal({"two.mp3", "00:00:02"}, Ui.Rows(audio.Panel1))
+    End Sub
+
+    <Fact>
     Public Sub LeftClickLoadsARowAndPlayPlaysIt()
         Dim audio = OpenWithTwoSounds(Ui.Fresh())
         Dim first = Ui.Get(Function() audio.Panel1.Controls(0))

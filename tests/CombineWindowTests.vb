@@ -15,6 +15,14 @@ Public Class CombineWindowTests
     End Sub
 
     <Fact>
+    Public Sub DroppedVideoFilesAreListedAndOthersLeftOut()
+        Ui.Click(Ui.Fresh().CombineFiles)
+        Dim combine = Ui.Get(Function() My.Forms.Form2)
+        Ui.Drop(combine.Panel1, Media.Sound("one.mp3", 3), Media.Film("clip2.mp4", 2))
+        Assert.Equal({"clip2.mp4", "00:00:02"}, Ui.Rows(combine.Panel1))
+    End Sub
+
+    <Fact>
     Public Sub RowsMoveUpMoveDownAndAreDeleted()
         Dim combine = OpenWithThreeClips()
         Dim second = Ui.Get(Function() combine.Panel1.Controls.Cast(Of Label).First(Function(l) l.Top = 25))

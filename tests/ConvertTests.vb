@@ -119,6 +119,8 @@ Public Class ConvertTests
         Ui.Click(audio.AddToVideo)
         Assert.Equal("Del Audio", Ui.Get(Function() window.AddAudio.Text))
         Assert.Contains("codec_name=mp3", Convert(window, "dubbed.mp4"))
+        Assert.Contains(" -map 0:v -map 1:a -t 3 ", File.ReadAllText(Batch))
+        Assert.Contains(" -acodec copy ", File.ReadAllText(Batch))
 
         Ui.Click(window.AddAudio)
         Assert.Equal({"Add Audio", ""}, Ui.Get(Function() {window.AddAudio.Text, window.AudioFileTextBox.Text}))

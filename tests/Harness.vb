@@ -88,6 +88,12 @@ Friend Module Ui
                 Invoke(row, {New MouseEventArgs(button, 1, 5, 5, 0)}))
     End Sub
 
+    ' Drops files on a list window's panel, as its DragDrop event reports them.
+    Friend Sub Drop(panel As Panel, ParamArray files() As String)
+        Run(Sub() GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).
+                Invoke(panel, {New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 5, 5, DragDropEffects.Link, DragDropEffects.Link)}))
+    End Sub
+
     ' The texts of a list window's rows, name and length, in row order.
     Friend Function Rows(panel As Panel) As String()
         Return [Get](Function() panel.Controls.Cast(Of Control).OrderBy(Function(c) c.Top * 2 + If(c.Left > 5, 1, 0)).
