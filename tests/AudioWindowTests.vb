@@ -1,9 +1,14 @@
 Public Class AudioWindowTests
 
-    Private Function OpenWithTwoSounds(window As Form1) As Form3
+    ' Opens a film, then the audio window from the main window.
+    Friend Shared Function OpenAudioWindow(window As Form1) As Form3
         Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
         Ui.Click(window.AddAudio)
-        Dim audio = Ui.Get(Function() My.Forms.Form3)
+        Return Ui.Get(Function() My.Forms.Form3)
+    End Function
+
+    Private Function OpenWithTwoSounds(window As Form1) As Form3
+        Dim audio = OpenAudioWindow(window)
         Ui.Click(audio.AddFilesButton, Media.Sound("one.mp3", 3))
         Ui.Click(audio.AddFilesButton, Media.Sound("two.mp3", 2))
         Return audio
@@ -19,10 +24,7 @@ Public Class AudioWindowTests
 
     <Fact>
     Public Sub DroppedAudioFilesAreListedAndOthersLeftOut()
-        Dim window = Ui.Fresh()
-        Ui.Click(window.LocFileButton, Media.Film("play.mp4", 6))
-        Ui.Click(window.AddAudio)
-        Dim audio = Ui.Get(Function() My.Forms.Form3)
+        Dim audio = OpenAudioWindow(Ui.Fresh())
         Ui.Drop(audio.Panel1, Media.Film("clip2.mp4", 2), Media.Sound("two.mp3", 2))
         Assert.Equal({"two.mp3", "00:00:02"}, Ui.Rows(audio.Panel1))
     End Sub

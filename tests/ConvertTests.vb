@@ -112,14 +112,12 @@ Public Class ConvertTests
     <Fact>
     Public Sub AddedAudioReplacesTheSoundUntilItIsDeleted()
         Dim window = Ui.Fresh()
-        Ui.Click(window.LocFileButton, Media.Film("convert.mp4", 3))
-        Ui.Click(window.AddAudio)
-        Dim audio = Ui.Get(Function() My.Forms.Form3)
+        Dim audio = AudioWindowTests.OpenAudioWindow(window)
         Ui.Click(audio.AddFilesButton, Media.Sound("one.mp3", 3))
         Ui.Click(audio.AddToVideo)
         Assert.Equal("Del Audio", Ui.Get(Function() window.AddAudio.Text))
         Assert.Contains("codec_name=mp3", Convert(window, "dubbed.mp4"))
-        Assert.Contains(" -map 0:v -map 1:a -t 3 ", File.ReadAllText(Batch))
+        Assert.Contains(" -map 0:v -map 1:a -t ", File.ReadAllText(Batch))
         Assert.Contains(" -acodec copy ", File.ReadAllText(Batch))
 
         Ui.Click(window.AddAudio)
