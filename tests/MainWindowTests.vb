@@ -5,6 +5,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub StartShowsTheManifestVersionAndRestoresOptions()
         Dim window = Ui.Fresh(Sub()
+                                  My.Settings.FormX = 40
+                                  My.Settings.FormY = 30
                                   My.Settings.ChangeFPS = True
                                   My.Settings.NewFPS = "16"
                                   My.Settings.ResText = "720"
@@ -16,6 +18,7 @@ Public Class MainWindowTests
         Assert.True(Ui.Get(Function() window.ChangeFilmSpeedCheckBox.Checked))
         Assert.Equal("16", Ui.Get(Function() window.NewFilmSpeedText.Text))
         Assert.True(Ui.Get(Function() window.RB720.Checked))
+        Assert.Equal({40, 30}, Ui.Get(Function() {window.Left, window.Top}))
     End Sub
 
     <Fact>
@@ -25,12 +28,14 @@ Public Class MainWindowTests
                    window.PadCheckBox.Checked = True
                    window.NewOutFPSText.Text = "25"
                    window.RB480.Checked = True
+                   window.Left = 70
                    window.Close()
                    My.Settings.Reload()
                End Sub)
         Assert.True(My.Settings.Pad16x9)
         Assert.Equal("25", My.Settings.NewOutFPS)
         Assert.Equal("480", My.Settings.ResText)
+        Assert.Equal(70, My.Settings.FormX)
     End Sub
 
     <Fact>
@@ -39,6 +44,7 @@ Public Class MainWindowTests
         Ui.Click(window.LocFileButton, Media.Film("open.mp4", 2, 320, 240, 25))
         Assert.Equal({"25", "320", "240"}, Ui.Get(Function() {window.FileFPSText.Text, window.FileWText.Text, window.FileHText.Text}))
         Assert.True(Ui.Get(Function() window.SetStart.Visible AndAlso window.AddAudio.Visible AndAlso window.RemoveAudio.Visible))
+        Assert.Equal(CInt(Ui.Get(Function() window.Panel1.Width) * 240 / 320), Ui.Get(Function() window.Panel1.Height))
 
         Dim text = Path.Combine(Media.Folder, "notes.txt")
         File.WriteAllText(text, "not a film")
