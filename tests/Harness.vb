@@ -67,8 +67,8 @@ Friend Module Ui
                      End Function)
     End Function
 
-    ' Clicks a button while a timer answers its file dialogs with these names, in turn, and closes
-    ' each message box, keeping its text.
+    ' Clicks a button while a timer answers its file dialogs with these names, in turn, and each
+    ' message box with its first button (OK, Yes), keeping the message's text.
     Friend Function Click(button As Button, ParamArray answers() As String) As List(Of String)
         Dim messages As New List(Of String)
         Dim queue As New Queue(Of String)(answers)
@@ -115,7 +115,7 @@ Friend Module Ui
             ElseIf kind.Name = "DialogForm" AndAlso open.Visible AndAlso queue.Count > 0 Then
                 Dim names = open.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown AndAlso box.GetType() Is GetType(ComboBox))
                 names.Text = queue.Dequeue()
-                Later(open.Controls.OfType(Of Button)().First(Function(b) b.Text = "&Open" OrElse b.Text = "&Save" OrElse b.Text = "Open" OrElse b.Text = "Save"))
+                Later(open.Controls.OfType(Of Button)().First(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", ""))))
             End If
         Next
     End Sub
@@ -123,7 +123,12 @@ End Module
 
 ' Media for the tests, made with ffmpeg at run time.
 Friend Module Media
-    Friend ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "film_crop_tests")
+    Friend ReadOnly Folder As String = Emptied(Path.Combine(Path.GetTempPath(), "film_crop_tests"))
+
+    Private Function Emptied(folder As String) As String
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Return folder
+    End Function
 
     ' A new name in the test folder, for a file the program writes.
     Friend Function Output(name As String) As String
@@ -133,11 +138,10 @@ Friend Module Media
         Return file
     End Function
 
-    ' A test pattern film with a tone unless told otherwise.
+    ' A test pattern film with a tone.
     Friend Function Film(name As String, seconds As Integer, Optional width As Integer = 320, Optional height As Integer = 240,
-                         Optional fps As Integer = 30, Optional sound As Boolean = True) As String
-        Dim audio = If(sound, $" -f lavfi -i sine=frequency=440:duration={seconds} -c:a aac", "")
-        Return Make(name, $"-f lavfi -i testsrc=duration={seconds}:size={width}x{height}:rate={fps}{audio} -c:v libx264 -pix_fmt yuv420p")
+                         Optional fps As Integer = 30) As String
+        Return Make(name, $"-f lavfi -i testsrc=duration={seconds}:size={width}x{height}:rate={fps} -f lavfi -i sine=frequency=440:duration={seconds} -c:a aac -c:v libx264 -pix_fmt yuv420p")
     End Function
 
     Friend Function Sound(name As String, seconds As Integer) As String
