@@ -2,7 +2,6 @@
 ' serves. It holds only the members Film_Crop calls: media facts read with Debian's ffprobe, a
 ' clock that moves the position while playing, and the frame at the position drawn with ffmpeg.
 ' No sound device is needed: Mute is a plain value.
-Imports System.Collections.Generic
 Imports System.Diagnostics
 Imports System.Drawing
 Imports System.Globalization
