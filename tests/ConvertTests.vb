@@ -10,6 +10,13 @@ Public Class ConvertTests
         Return Media.Probe(film)
     End Function
 
+    ' The main window anew, with a 3 s film opened.
+    Private Function Opened() As Form1
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("convert.mp4", 3))
+        Return window
+    End Function
+
     Private Sub Trim(window As Form1, start As Double, [end] As Double)
         Ui.Run(Sub() window.MyPlayer.Position.Current = TimeSpan.FromSeconds(start))
         Ui.Click(window.SetStart)
@@ -19,8 +26,7 @@ Public Class ConvertTests
 
     <Fact>
     Public Sub AdjustedSizeKeepsTheCropAndTheTrimAndRemoveAudioDropsTheSound()
-        Dim window = Ui.Fresh()
-        Ui.Click(window.LocFileButton, Media.Film("convert.mp4", 3))
+        Dim window = Opened()
         Ui.Run(Sub()
                    window.Splitter1.SplitPosition = 100
                    window.Splitter4.SplitPosition = 60
@@ -36,8 +42,7 @@ Public Class ConvertTests
 
     <Fact>
     Public Sub Output480PTakesTheOutputRateAndTheBrightnessAndSaturationFilters()
-        Dim window = Ui.Fresh()
-        Ui.Click(window.LocFileButton, Media.Film("convert.mp4", 3))
+        Dim window = Opened()
         Ui.Run(Sub()
                    window.RB480.Checked = True
                    window.ChangeOutFPSCheckbox.Checked = True
@@ -54,8 +59,7 @@ Public Class ConvertTests
 
     <Fact>
     Public Sub PadTo16x9WidensTheFrame()
-        Dim window = Ui.Fresh()
-        Ui.Click(window.LocFileButton, Media.Film("convert.mp4", 3))
+        Dim window = Opened()
         Ui.Run(Sub() window.PadCheckBox.Checked = True)
         Dim facts = Convert(window, "padded.mp4")
         Assert.InRange(Media.Value(facts, "width") / Media.Value(facts, "height"), 1.76, 1.79)
@@ -63,8 +67,7 @@ Public Class ConvertTests
 
     <Fact>
     Public Sub FilmSpeedScalesTheTrimmedDuration()
-        Dim window = Ui.Fresh()
-        Ui.Click(window.LocFileButton, Media.Film("convert.mp4", 3))
+        Dim window = Opened()
         Ui.Run(Sub()
                    window.NewFilmSpeedText.Text = "15"
                    window.ChangeFilmSpeedCheckBox.Checked = True
