@@ -1,7 +1,8 @@
 #!/bin/bash
 # Builds Film_Crop and starts it under Mono, or with "test" builds it and runs the tests, with the
-# stand-ins from stubs/: the preload library that hands a started .bat to the cmd stand-in, and
-# Debian's ffmpeg as ffmpeg.exe beside Film_Crop.exe. Under Xvfb where there is no display.
+# stand-ins from stubs/: the preload library that hands a started .bat to the cmd stand-in and a URL
+# to xdg-open, and Debian's ffmpeg as ffmpeg.exe beside Film_Crop.exe. Under Xvfb where there is no
+# display.
 set -e
 here=$(cd "$(dirname "$0")" && pwd)
 mkdir -p "$here/stubs/bin"

@@ -67,16 +67,20 @@ Friend Module Ui
                      End Function)
     End Function
 
-    ' Clicks a button while a timer answers its file dialogs with these names, in turn, and each
-    ' message box with its first button (OK, Yes), keeping the message's text.
-    Friend Function Click(button As Button, ParamArray answers() As String) As List(Of String)
+    ' Clicks a button or a check box while a timer answers its file dialogs with these names, in
+    ' turn, and each message box with its first button (OK, Yes), keeping the message's text.
+    Friend Function Click(button As ButtonBase, ParamArray answers() As String) As List(Of String)
         Dim messages As New List(Of String)
         Dim queue As New Queue(Of String)(answers)
         Run(Sub()
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
                 AddHandler timer.Tick, Sub() Answer(queue, messages)
                 timer.Start()
-                button.PerformClick()
+                If TypeOf button Is CheckBox Then
+                    DirectCast(button, CheckBox).Checked = Not DirectCast(button, CheckBox).Checked
+                Else
+                    DirectCast(button, Button).PerformClick()
+                End If
                 timer.Dispose()
             End Sub)
         Return messages

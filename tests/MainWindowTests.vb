@@ -104,4 +104,20 @@ Public Class MainWindowTests
         Assert.Equal("00:00:00 / 00:00:11", Ui.Get(Function() window.VideoTime.Text))
     End Sub
 
+    <Fact>
+    Public Sub WebsiteAndTheDenoiseOfferHandTheirAddressesToTheBrowser()
+        Dim record = Media.Output("browser.txt")
+        Dim browser = Path.Combine(Media.Folder, "browser.sh")
+        File.WriteAllText(browser, $"echo ""$1"" >> ""{record}""{vbLf}")
+        Environment.SetEnvironmentVariable("BROWSER", "sh " & browser)
+        Environment.SetEnvironmentVariable("ProgramFiles(x86)", Nothing)
+        Dim window = Ui.Fresh()
+        Ui.Click(window.Button1)
+        Ui.WaitFor(Function() File.Exists(record))
+        Assert.Contains("download and install AviSynthPlus?", String.Join("", Ui.Click(window.DenoiseCheckBox)))
+        Ui.WaitFor(Function() File.ReadAllLines(record).Length = 2)
+        Assert.Equal({"http://www.videotools.example/", "http://www.videotools.example/Film_Crop/Enable_Denoise.zip"}, File.ReadAllLines(record))
+        Assert.False(Ui.Get(Function() window.DenoiseCheckBox.Checked OrElse window.IsDisposed))
+    End Sub
+
 End Class
