@@ -4,7 +4,6 @@
    as for an executable file). In their place execve runs %COMSPEC% /c <file> for the .bat and
    xdg-open <url> for the URL. Nothing else changes. */
 #define _GNU_SOURCE
-#include <ctype.h>
 #include <dlfcn.h>
 #include <stdlib.h>
 #include <string.h>
@@ -19,13 +18,13 @@ static int is_bat(const char *path)
     return n > 4 && strcasecmp(path + n - 4, ".bat") == 0 && stat(path, &st) == 0 && S_ISREG(st.st_mode);
 }
 
-/* The URL in the path, from the start of its scheme, or NULL. */
+/* The URL in the path, after the folder Mono put in front of it, or NULL. */
 static const char *url_in(const char *path)
 {
     const char *mark = path ? strstr(path, "://") : NULL, *start = mark;
-    while (start && start > path && (isalnum((unsigned char)start[-1]) || strchr("+-.", start[-1])))
+    while (start && start > path && start[-1] != '/')
         start--;
-    return start && start < mark && isalpha((unsigned char)*start) ? start : NULL;
+    return start && start < mark ? start : NULL;
 }
 
 int access(const char *path, int mode)

@@ -76,11 +76,8 @@ Friend Module Ui
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
                 AddHandler timer.Tick, Sub() Answer(queue, messages)
                 timer.Start()
-                If TypeOf button Is CheckBox Then
-                    DirectCast(button, CheckBox).Checked = Not DirectCast(button, CheckBox).Checked
-                Else
-                    DirectCast(button, Button).PerformClick()
-                End If
+                Dim box = TryCast(button, CheckBox)
+                If box IsNot Nothing Then box.Checked = Not box.Checked Else DirectCast(button, Button).PerformClick()
                 timer.Dispose()
             End Sub)
         Return messages
