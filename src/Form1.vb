@@ -420,7 +420,9 @@ Public Class Form1
 
          Dim ffbox As StreamWriter
          ' This method required wo delete file with datadeleted above.
-         ffbox = My.Computer.FileSystem.OpenTextFileWriter(TmpPath & "Film_Crop_Bat.bat", True, System.Text.Encoding.ASCII)
+         ffbox = My.Computer.FileSystem.OpenTextFileWriter(TmpPath & "Film_Crop_Bat.bat", True, New System.Text.UTF8Encoding(False))
+         ' The lines are UTF-8, so cmd is switched to that code page first.
+         ffbox.WriteLine("chcp 65001 > nul")
          ' The batch runs the denoise script, then ffmpeg, then removes the script, then pauses so
          ' the console stays open for reading ffmpeg's output.
          If DenoiseCheckBox.Checked Then
@@ -457,7 +459,7 @@ Public Class Form1
          Play.BackgroundImage = My.Resources.play
       End If
 
-      If AudioFileTextBox.Visible And MyPlayer.Position.Current.TotalMilliseconds <= MyAudioPlayer.Media.Length.TotalMilliseconds - 500 Then
+      If AudioFileTextBox.Visible And MyPlayer.Position.FromStart.TotalMilliseconds <= MyAudioPlayer.Media.Length.TotalMilliseconds - 500 Then
          ' External audio is resynced only when it drifts 500 ms or more from the video, so small
          ' differences do not cause constant seeking.
          If Math.Abs(MyPlayer.Position.FromStart.TotalMilliseconds -
@@ -615,6 +617,8 @@ Public Class Form1
       If NewFilmSpeedText.Text <> "" And ChangeFilmSpeedCheckBox.Checked Then
          ' Preview rate is new fps / file fps, so 18 / 30 plays at 0.6.
          MyPlayer.Speed.Rate = Val(NewFilmSpeedText.Text) / Val(FileFPSText.Text)
+      Else
+         MyPlayer.Speed.Rate = 1
       End If
       Update_Videotime()
    End Sub

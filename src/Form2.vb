@@ -125,8 +125,10 @@ Public Class Form2
         Next
 
         InFileOnly = Mid(InFile, InStrRev(InFile, IO.Path.DirectorySeparatorChar) + 1)
+        ' The item is matched by its path, since the Name column hides known extensions. Without a
+        ' Length column (headers in another language) the default is kept.
         For Each f In FileFldr.Items()
-            If FileFldr.GetDetailsOf(f, FileName) = InFileOnly Then
+            If FileLength > 0 AndAlso IO.Path.GetFileName(f.Path) = InFileOnly Then
                 GetLength = FileFldr.GetDetailsOf(f, FileLength)
                 Exit For
             End If
@@ -178,7 +180,7 @@ Public Class Form2
                 ' ignored.
                 FileIO.FileSystem.DeleteFile(TempPath & "TempFileCombine.txt")
                 On Error GoTo 0
-                CombineInput = My.Computer.FileSystem.OpenTextFileWriter(TempPath & "TempFileCombine.txt", True, System.Text.Encoding.ASCII)
+                CombineInput = My.Computer.FileSystem.OpenTextFileWriter(TempPath & "TempFileCombine.txt", True, New System.Text.UTF8Encoding(False))
 
                 'Loop through panel and get names of text files
                 For Each CombineLable In Panel1.Controls
@@ -200,7 +202,9 @@ Public Class Form2
                 On Error Resume Next
                 FileIO.FileSystem.DeleteFile(TempPath & "TempFileCombine.bat")
                 On Error GoTo 0
-                CombineInput = My.Computer.FileSystem.OpenTextFileWriter(TempPath & "TempFileCombine.bat", True, System.Text.Encoding.ASCII)
+                CombineInput = My.Computer.FileSystem.OpenTextFileWriter(TempPath & "TempFileCombine.bat", True, New System.Text.UTF8Encoding(False))
+                ' The lines are UTF-8, so cmd is switched to that code page first.
+                CombineInput.WriteLine("chcp 65001 > nul")
                 ' Percent signs are doubled so the batch interpreter does not expand them inside
                 ' paths.
                 CombineInput.WriteLine(("""" & Application.StartupPath & "\ffmpeg.exe"" " & CombineLine).Replace("%", "%%"))
@@ -243,8 +247,9 @@ Public Class Form2
         Dim FirstLabel = Nothing
         Dim SecondLabel = Nothing
 
-        ' Row 0 has no row above it, so the top item never moves.
-        If FileContextItemTop > 0 Then
+        ' Row 0 has no row above it, so the top item never moves. The saved Top is on screen, so
+        ' the scroll is taken off.
+        If FileContextItemTop - Panel1.AutoScrollPosition.Y > 0 Then
             ' The previous row and the current row each hold a name label and a length label.
             ' Controls order pairs name with name and length with length. Only Text is swapped, so
             ' the labels keep their positions, and the loop stops after the second swap.
@@ -276,6 +281,10 @@ Public Class Form2
             Next
 
         End If
+        ' The tooltips follow the swapped texts.
+        For Each label As Label In Panel1.Controls
+            ToolTip1.SetToolTip(label, label.Text)
+        Next
         Panel1.Refresh()
 
     End Sub
@@ -314,18 +323,22 @@ Public Class Form2
 
         Next
 
+        ' The tooltips follow the swapped texts.
+        For Each label As Label In Panel1.Controls
+            ToolTip1.SetToolTip(label, label.Text)
+        Next
         Panel1.Refresh()
 
     End Sub
 
     Private Sub Delete_Click(sender As Object, e As EventArgs) Handles Delete.Click
 
-        ' Each loop removes one label of the row, name or length. It stops right after Remove so
+        ' Each loop removes one label of the row, name or length. It stops right after Dispose so
         ' the loop never continues over the changed collection.
         For Each label As Label In Panel1.Controls
             If label.Top = FileContextItemTop Then
 
-                Panel1.Controls.Remove(label)
+                label.Dispose()
                 Exit For
 
             End If
@@ -335,7 +348,7 @@ Public Class Form2
         For Each label As Label In Panel1.Controls
             If label.Top = FileContextItemTop Then
 
-                Panel1.Controls.Remove(label)
+                label.Dispose()
                 Exit For
 
             End If
@@ -385,7 +398,7 @@ Public Class Form2
         For Each InFile In InFiles
             Cursor = Cursors.WaitCursor
             ' Must be a video file
-            If InStrRev(InFile, ".") > 0 AndAlso InStr(".mp4,.avi,.m4v,.mkv,.mov,.mpeg,.mpg,.wmv", Mid(LCase(InFile), InStrRev(InFile, "."))) Then
+            If InStrRev(InFile, ".") > 0 AndAlso InStr(".mp4,.avi,.m4v,.mkv,.mov,.mpeg,.mpg,.wmv,", Mid(LCase(InFile), InStrRev(InFile, ".")) & ",") Then
                 FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
                 CreateLabel(InFile)
             End If

@@ -50,7 +50,7 @@ Public Class Form3
             Next
             ' The last file picked is loaded for preview.
             LoadAudio(TempString)
-            Panel1.ScrollControlIntoView(Panel1.Controls(Panel1.Controls.Count - 1))
+            If Panel1.Controls.Count > 0 Then Panel1.ScrollControlIntoView(Panel1.Controls(Panel1.Controls.Count - 1))
 
             ' The folder comes from the first selected file.
             My.Settings.LastAudioFolder = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, Path.DirectorySeparatorChar))
@@ -126,8 +126,10 @@ Public Class Form3
         Next counter
         FoundNameLength = Mid(InFile, InStrRev(InFile, Path.DirectorySeparatorChar) + 1)
 
+        ' The item is matched by its path, since the Name column hides known extensions. Without a
+        ' Length column (headers in another language) the default is kept.
         For Each item In objFolder.Items
-            If objFolder.GetDetailsOf(item, ColumnNumber) = FoundNameLength Then
+            If LengthNumber > 0 AndAlso Path.GetFileName(item.Path) = FoundNameLength Then
                 GetLength = objFolder.GetDetailsOf(item, LengthNumber)
                 Exit For
             End If
@@ -181,9 +183,17 @@ Public Class Form3
                     TList.Add(TimeSpan.Parse(LengthLabel.Text))
                 End If
             Else
-                Panel1.Controls(Panel1.Controls.Count - 1).Dispose()
-                Panel1.Controls(Panel1.Controls.Count - 1).Dispose()
+                ' No length was found: the pair is removed, the rows below it move up, and the
+                ' panel is read again, since its indexes have changed.
+                Dim EmptyTop As Integer = Panel1.Controls(Cnt).Top
+                Panel1.Controls(Cnt).Dispose()
+                Panel1.Controls(Cnt - 1).Dispose()
                 Plist.RemoveAt(Plist.Count - 1)
+                For Each FileItem As Label In Panel1.Controls
+                    If FileItem.Top > EmptyTop Then FileItem.Top -= 25
+                Next
+                UpdateAudioTime()
+                Exit Sub
             End If
 
         Next
@@ -234,7 +244,7 @@ Public Class Form3
                 On Error GoTo 0
 
                 Dim sqw2 As System.IO.StreamWriter
-                sqw2 = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.txt", True, System.Text.Encoding.ASCII)
+                sqw2 = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.txt", True, New System.Text.UTF8Encoding(False))
                 For Each ctl In Panel1.Controls
                     ' Compared case-insensitively because Windows paths are case-insensitive.
                     If UCase(ctl.text) = UCase(OutFile) Then   ' check for output file name the same as input name
@@ -263,7 +273,9 @@ Public Class Form3
                 On Error GoTo 0
                 'write batch file with contents
                 Dim sqw As System.IO.StreamWriter
-                sqw = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.bat", True, System.Text.Encoding.ASCII)
+                sqw = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.bat", True, New System.Text.UTF8Encoding(False))
+                ' The lines are UTF-8, so cmd is switched to that code page first.
+                sqw.WriteLine("chcp 65001 > nul")
                 ' Percent signs are doubled because cmd expands %... in batch files.
                 sqw.WriteLine((Chr(34) & Application.StartupPath & "\ffmpeg.exe" & Chr(34) & " " & Contents).Replace("%", "%%"))
                 sqw.Close()
@@ -368,8 +380,8 @@ Public Class Form3
         Dim Swap1 As Object = Nothing
         Dim Swap2 As Object = Nothing
 
-        ' The top row has no row above it.
-        If FileContextItemTop > 0 Then
+        ' The top row has no row above it. The saved Top is on screen, so the scroll is taken off.
+        If FileContextItemTop - Panel1.AutoScrollPosition.Y > 0 Then
             ' Controls are walked in index order, so the row above is met first. In each row the
             ' file label comes before the length label. Only the texts are swapped, so every
             ' control keeps its position and index.
@@ -398,6 +410,10 @@ Public Class Form3
             Next
         End If
 
+        ' The tooltips follow the swapped texts.
+        For Each FileItem As Label In Panel1.Controls
+            ToolTip1.SetToolTip(FileItem, FileItem.Text)
+        Next
         Panel1.Refresh()
     End Sub
 
@@ -433,6 +449,10 @@ Public Class Form3
             End If
         Next
 
+        ' The tooltips follow the swapped texts.
+        For Each FileItem As Label In Panel1.Controls
+            ToolTip1.SetToolTip(FileItem, FileItem.Text)
+        Next
         Panel1.Refresh()
     End Sub
 
@@ -442,13 +462,13 @@ Public Class Form3
         ' the same Top.
         For Each FileItem As Label In Panel1.Controls
             If FileItem.Top = FileContextItemTop Then
-                Panel1.Controls.Remove(FileItem)
+                FileItem.Dispose()
                 Exit For
             End If
         Next
         For Each FileItem As Label In Panel1.Controls
             If FileItem.Top = FileContextItemTop Then
-                Panel1.Controls.Remove(FileItem)
+                FileItem.Dispose()
                 Exit For
             End If
         Next
@@ -490,11 +510,12 @@ Public Class Form3
             TempString = FilePath
             Me.Cursor = Cursors.WaitCursor
             ' Accepts the same extensions as the open dialog filter.
-            If InStrRev(FilePath, ".") > 0 AndAlso InStr(".mp3,.wav,.wma,.avi", Mid(LCase(FilePath), InStrRev(FilePath, "."))) <> 0 Then
+            If InStrRev(FilePath, ".") > 0 AndAlso InStr(".mp3,.wav,.wma,.avi,", Mid(LCase(FilePath), InStrRev(FilePath, ".")) & ",") <> 0 Then
                 objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, Path.DirectorySeparatorChar)))
                 CreateLabel(FilePath)
             End If
         Next
+        UpdateAudioTime()
         If Panel1.Controls.Count > 0 Then Panel1.ScrollControlIntoView(Panel1.Controls(Panel1.Controls.Count - 1))
 
         Me.BringToFront()

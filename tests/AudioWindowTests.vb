@@ -30,6 +30,20 @@ Public Class AudioWindowTests
     End Sub
 
     <Fact>
+    Public Sub FilesWithNoLengthAreLeftOutAndTheRowsBelowMoveUp()
+        Dim audio = OpenAudioWindow(Ui.Fresh())
+        Dim notes = Path.Combine(Media.Folder, "notes.mp3")
+        File.WriteAllText(notes, "not a sound")
+        Ui.Click(audio.AddFilesButton, notes)
+        Assert.Empty(Ui.Rows(audio.Panel1))
+        Ui.Click(audio.AddFilesButton, $"""{notes}"" ""{Media.Sound("two.mp3", 2)}""")
+        Assert.Equal({"two.mp3", "00:00:02"}, Ui.Rows(audio.Panel1))
+        Assert.Equal("Total Audio Duration: 00:00:02", Ui.Get(Function() audio.AudioDuration.Text))
+        Ui.Press(Ui.Get(Function() audio.Panel1.Controls(0)), MouseButtons.Left)
+        Assert.Equal(Media.Sound("two.mp3", 2), Ui.Get(Function() audio.AudioFile.Text))
+    End Sub
+
+    <Fact>
     Public Sub LeftClickLoadsARowAndPlayPlaysIt()
         Dim audio = OpenWithTwoSounds(Ui.Fresh())
         Dim first = Ui.Get(Function() audio.Panel1.Controls(0))
@@ -68,6 +82,12 @@ Public Class AudioWindowTests
         Ui.Press(Ui.Get(Function() audio.Panel1.Controls(2)), MouseButtons.Right)
         Ui.Run(Sub() audio.Delete.PerformClick())
         Assert.Equal({"There must be 2 or more files selected."}, Ui.Click(audio.CombineFilesButton, Media.Output("alone.mp3")))
+
+        ' Names beyond ASCII reach the list and the batch file whole.
+        Ui.Click(audio.AddFilesButton, Media.Sound("deuxé.mp3", 2))
+        Assert.Empty(Ui.Click(audio.CombineFilesButton, Media.Output("jointé.mp3")))
+        Ui.WaitFor(Function() audio.Panel1.Controls.Count = 6, 120)
+        Assert.Equal({"jointé.mp3", "00:00:05"}, Ui.Rows(audio.Panel1).Skip(4))
     End Sub
 
 End Class

@@ -53,6 +53,14 @@ Public Class CombineWindowTests
         combine = Ui.Get(Function() My.Forms.Form2)
         Ui.Click(combine.AddFileButton, Media.Film("clip1.mp4", 1))
         Assert.Equal({"There must be 2 or more files selected."}, Ui.Click(combine.CombineButton, Media.Output("alone.mp4")))
+
+        ' Names beyond ASCII reach the list and the batch file whole.
+        Ui.Click(combine.AddFileButton, Media.Film("clipé.mp4", 2))
+        joining = Ui.Get(Function() combine.CombineProcess)
+        joined = Media.Output("joinedé.mp4")
+        Assert.Empty(Ui.Click(combine.CombineButton, joined))
+        Ui.WaitFor(Function() joining.HasExited, 120)
+        Assert.InRange(Media.Seconds(joined), 2.9, 3.2)
     End Sub
 
 End Class

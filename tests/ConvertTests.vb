@@ -58,10 +58,11 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
-    Public Sub PadTo16x9WidensTheFrame()
-        Dim window = Opened()
+    Public Sub PadTo16x9WidensTheFrameAndNamesBeyondAsciiReachFfmpeg()
+        Dim window = Ui.Fresh()
+        Ui.Click(window.LocFileButton, Media.Film("filmé.mp4", 2))
         Ui.Run(Sub() window.PadCheckBox.Checked = True)
-        Dim facts = Convert(window, "padded.mp4")
+        Dim facts = Convert(window, "paddé.mp4")
         Assert.InRange(Media.Value(facts, "width") / Media.Value(facts, "height"), 1.76, 1.79)
     End Sub
 
@@ -107,9 +108,9 @@ Public Class ConvertTests
         Ui.Click(window.ConvertButton, output)
         Ui.WaitFor(Function() window.Process2.HasExited, 120)
         Dim lines = File.ReadAllLines(Batch)
-        Assert.Equal($"call ""{Application.StartupPath}\Denoise\Denoise.bat"" ""High"" ""{film}"" ""{output}""", lines(0))
-        Assert.Contains(" -i ""%temp%\convert.mp4.avs"" ", lines(1))
-        Assert.Equal("del ""%temp%\convert.mp4.avs""", lines(2))
+        Assert.Equal($"call ""{Application.StartupPath}\Denoise\Denoise.bat"" ""High"" ""{film}"" ""{output}""", lines(1))
+        Assert.Contains(" -i ""%temp%\convert.mp4.avs"" ", lines(2))
+        Assert.Equal("del ""%temp%\convert.mp4.avs""", lines(3))
     End Sub
 
     <Fact>
@@ -119,6 +120,12 @@ Public Class ConvertTests
         Ui.Click(audio.AddFilesButton, Media.Sound("one.mp3", 3))
         Ui.Click(audio.AddToVideo)
         Assert.Equal("Del Audio", Ui.Get(Function() window.AddAudio.Text))
+        ' From a start past the sound's length, the sound plays in step with the film from its own start.
+        Ui.Run(Sub() window.MyPlayer.Position.Current = TimeSpan.FromSeconds(3))
+        Ui.Click(window.SetStart)
+        Ui.Click(window.Play)
+        Ui.WaitFor(Function() window.VideoTime.Text.StartsWith("00:00:01"))
+        Assert.InRange(Ui.Get(Function() window.MyAudioPlayer.Position.Current.TotalSeconds), 0.5, 2)
         Assert.Contains("codec_name=mp3", Convert(window, "dubbed.mp4"))
         Assert.Contains(" -map 0:v -map 1:a -t ", File.ReadAllText(Batch))
         Assert.Contains(" -acodec copy ", File.ReadAllText(Batch))
