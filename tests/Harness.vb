@@ -12,15 +12,23 @@ Friend Module Ui
     Private Sub Start()
         If Host IsNot Nothing Then Return
         Dim ready As New ManualResetEvent(False)
+        Dim failure As Exception = Nothing
         Dim loopThread As New Thread(Sub()
-                                         Host = New Control()
-                                         Host.CreateControl()
-                                         ready.Set()
-                                         Application.Run()
+                                         Try
+                                             Host = New Control()
+                                             Host.CreateControl()
+                                         Catch ex As Exception
+                                             failure = ex
+                                         Finally
+                                             ready.Set()
+                                         End Try
+                                         If failure Is Nothing Then Application.Run()
                                      End Sub) With {.IsBackground = True}
         loopThread.SetApartmentState(ApartmentState.STA)
         loopThread.Start()
         ready.WaitOne()
+        ' A display that can't be opened fails the test instead of leaving it waiting.
+        If failure IsNot Nothing Then Host = Nothing : Throw New InvalidOperationException("The forms could not start.", failure)
     End Sub
 
     Friend Function [Get](Of T)(read As Func(Of T)) As T
