@@ -18,17 +18,19 @@ Friend Module Ui
                                              Host = New Control()
                                              Host.CreateControl()
                                          Catch ex As Exception
+                                             Host = Nothing
                                              failure = ex
+                                             Return
                                          Finally
                                              ready.Set()
                                          End Try
-                                         If failure Is Nothing Then Application.Run()
+                                         Application.Run()
                                      End Sub) With {.IsBackground = True}
         loopThread.SetApartmentState(ApartmentState.STA)
         loopThread.Start()
         ready.WaitOne()
         ' A display that can't be opened fails the test instead of leaving it waiting.
-        If failure IsNot Nothing Then Host = Nothing : Throw New InvalidOperationException("The forms could not start.", failure)
+        If failure IsNot Nothing Then Throw New InvalidOperationException("The forms could not start.", failure)
     End Sub
 
     Friend Function [Get](Of T)(read As Func(Of T)) As T
