@@ -208,7 +208,7 @@ Public Class Form1
 
    Private Sub ConvertButton_Click_1(sender As Object, e As EventArgs) Handles ConvertButton.Click
       ' convert file to fpngs, then output to new video file in temp folder.
-      Dim AudioFileName As String
+      Dim OutFile As String
       Dim TmpPath As String = Path.GetTempPath()
       Dim FileName As String = Mid$(FileText.Text, InStrRev(FileText.Text, Path.DirectorySeparatorChar) + 1)
 
@@ -229,29 +229,29 @@ Public Class Form1
 
          My.Settings.LastSaveFolder = Strings.Left(SaveFileDialog1.FileName, InStrRev(SaveFileDialog1.FileName, Path.DirectorySeparatorChar))
          My.Settings.Save()
-         AudioFileName = SaveFileDialog1.FileName
-         Dim FFMpegPath As String
+         OutFile = SaveFileDialog1.FileName
+         Dim FFMpegArgs As String
          ' -y lets ffmpeg overwrite an existing output without stopping the batch to ask.
-         FFMpegPath = "-y"
+         FFMpegArgs = "-y"
          GetOutputHeight()
          If ChangeFilmSpeedCheckBox.Checked Then
             If Val(NewFilmSpeedText.Text) <> Val(FileFPSText.Text) Then
                ' Placed before -i, -r applies to the input and reinterprets its frame rate, which
                ' is what changes the playback speed. It is added only when the rates differ, so an
                ' unchanged rate can still stream copy.
-               FFMpegPath &= " -r " & NewFilmSpeedText.Text
+               FFMpegArgs &= " -r " & NewFilmSpeedText.Text
             End If
 
             If MyPlayer.Media.Duration <> MyPlayer.Media.Length Then
                ' Start and length are scaled by file fps / new fps because -r before the input
                ' retimes every frame, so the trimmed times stretch with it. With a 30 fps file
                ' shown at 18, a start at 6 s becomes -ss 10.
-               FFMpegPath &= " -ss " & MyPlayer.Media.StartTime.TotalSeconds * (Val(FileFPSText.Text) / Val(NewFilmSpeedText.Text)) &
+               FFMpegArgs &= " -ss " & MyPlayer.Media.StartTime.TotalSeconds * (Val(FileFPSText.Text) / Val(NewFilmSpeedText.Text)) &
                   " -t " & MyPlayer.Media.Duration.TotalSeconds * (Val(FileFPSText.Text) / Val(NewFilmSpeedText.Text))
             End If
          Else
             If MyPlayer.Media.Duration <> MyPlayer.Media.Length Then
-               FFMpegPath &= " -ss " & MyPlayer.Media.StartTime.TotalSeconds &
+               FFMpegArgs &= " -ss " & MyPlayer.Media.StartTime.TotalSeconds &
                   " -t " & MyPlayer.Media.Duration.TotalSeconds
             End If
          End If
@@ -260,9 +260,9 @@ Public Class Form1
             ' With denoise, ffmpeg reads a script in %temp% named after the input file. The batch
             ' creates it first through Denoise.bat and deletes it after ffmpeg, and cmd expands
             ' %temp% when the batch runs.
-            FFMpegPath &= " -i ""%temp%\" & FileName & ".avs"""
+            FFMpegArgs &= " -i ""%temp%\" & FileName & ".avs"""
          Else
-            FFMpegPath &= " -i """ & FileText.Text & """"
+            FFMpegArgs &= " -i """ & FileText.Text & """"
          End If
 
          If ChangeFilmSpeedCheckBox.Checked Then
@@ -270,20 +270,20 @@ Public Class Form1
                ' Video comes from the first input and audio from the second. -t after the last
                ' input is an output option, so it cuts the result to the trimmed, speed-scaled
                ' length even when the audio file is longer.
-               FFMpegPath &= " -i """ & AudioFileTextBox.Text & """ -map 0:v -map 1:a" &
+               FFMpegArgs &= " -i """ & AudioFileTextBox.Text & """ -map 0:v -map 1:a" &
                   " -t " & MyPlayer.Media.Duration.TotalSeconds * (Val(FileFPSText.Text) / Val(NewFilmSpeedText.Text))
             End If
          Else
             If AudioFileTextBox.Text <> "" Then
-               FFMpegPath &= " -i """ & AudioFileTextBox.Text & """ -map 0:v -map 1:a" &
+               FFMpegArgs &= " -i """ & AudioFileTextBox.Text & """ -map 0:v -map 1:a" &
                   " -t " & MyPlayer.Media.Duration.TotalSeconds
             Else
-               FFMpegPath &= " -i """ & FileText.Text & """"
+               FFMpegArgs &= " -i """ & FileText.Text & """"
             End If
          End If
          '5.13    Find out if cropping needed.
          If CInt(WidthText.Text) + CInt(HeightText.Text) <> CInt(FileWText.Text) + CInt(FileHText.Text) Then
-            FFMpegPath &= " -vf ""crop='" & WidthText.Text & ":" & HeightText.Text & ":" & XText.Text & ":" & YText.Text & "'"
+            FFMpegArgs &= " -vf ""crop='" & WidthText.Text & ":" & HeightText.Text & ":" & XText.Text & ":" & YText.Text & "'"
          End If
 
          '.5.44 leave byte aligned, ffmpeg can do without pad.
@@ -291,96 +291,96 @@ Public Class Form1
             ' Each filter either opens the quoted -vf chain or joins it with a comma, and the
             ' quote is closed once after the last filter. The order crop, eq, hue, pad, framerate
             ' matters because pad works on the cropped size.
-            If InStr(FFMpegPath, "-vf") Then
-               FFMpegPath &= ","
+            If InStr(FFMpegArgs, "-vf") Then
+               FFMpegArgs &= ","
             Else
-               FFMpegPath &= " -vf """
+               FFMpegArgs &= " -vf """
             End If
-            FFMpegPath &= "eq=brightness=" & MyPlayer.Video.Brightness * 0.4 '  .4 factor to compensate for ffmpeg.
+            FFMpegArgs &= "eq=brightness=" & MyPlayer.Video.Brightness * 0.4 '  .4 factor to compensate for ffmpeg.
          End If
          If MyPlayer.Video.Saturation <> 0 Then
-            If InStr(FFMpegPath, "-vf") Then
-               FFMpegPath &= ","
+            If InStr(FFMpegArgs, "-vf") Then
+               FFMpegArgs &= ","
             Else
-               FFMpegPath &= " -vf """
+               FFMpegArgs &= " -vf """
             End If
             If MyPlayer.Video.Saturation <= 0 Then
                ' Neutral saturation is s=1, so negative values lower it: -0.5 gives s=0.5. Zero
                ' never reaches here because of the check above.
-               FFMpegPath &= "hue=s=" & 1 + MyPlayer.Video.Saturation
+               FFMpegArgs &= "hue=s=" & 1 + MyPlayer.Video.Saturation
             Else
                ' Positive values are scaled up, so 0.5 gives s=4.5.
-               FFMpegPath &= "hue=s=" & (MyPlayer.Video.Saturation * 9) '   was 4
+               FFMpegArgs &= "hue=s=" & (MyPlayer.Video.Saturation * 9) '   was 4
             End If
          End If
 
          If PadCheckBox.Checked Then
-            If InStr(FFMpegPath, "-vf") Then
-               FFMpegPath &= ","
+            If InStr(FFMpegArgs, "-vf") Then
+               FFMpegArgs &= ","
             Else
-               FFMpegPath &= " -vf """
+               FFMpegArgs &= " -vf """
             End If
             ' A crop narrower than 16:9 is widened, otherwise it is heightened, and -1:-1 centres
             ' the picture. A 640x480 crop is padded to about 853x480.
             If CInt(HeightText.Text) / 9 * 16 > CInt(WidthText.Text) Then
-               FFMpegPath &= "pad='ih/9*16:ih:-1:-1'"
+               FFMpegArgs &= "pad='ih/9*16:ih:-1:-1'"
             Else
-               FFMpegPath &= "pad='iw:iw/16*9:-1:-1'"
+               FFMpegArgs &= "pad='iw:iw/16*9:-1:-1'"
             End If
          End If
 
          If ChangeOutFPSCheckbox.Checked And NewOutFPSText.Text.Trim <> "" Then
-            If InStr(FFMpegPath, "-vf") Then
-               FFMpegPath &= ","
+            If InStr(FFMpegArgs, "-vf") Then
+               FFMpegArgs &= ","
             Else
-               FFMpegPath &= " -vf """
+               FFMpegArgs &= " -vf """
             End If
-            FFMpegPath &= "framerate='fps=" & NewOutFPSText.Text & "'"
+            FFMpegArgs &= "framerate='fps=" & NewOutFPSText.Text & "'"
          End If
 
-         If InStr(FFMpegPath, "-vf") Then
-            FFMpegPath &= """"
+         If InStr(FFMpegArgs, "-vf") Then
+            FFMpegArgs &= """"
          End If
 
          ' Without an audio file, and with the clip's own audio missing or removed, the output has
          ' no audio track.
-         Dim audiommand As String = " -an"
+         Dim audiocommand As String = " -an"
          If AudioFileTextBox.Text = "" Then
             If MyPlayer.Has.Audio And Not RemoveAudio.Checked Then
                ' With the checkbox off the speed text is ignored, so a leftover value never
                ' triggers a tempo change.
                If Val(NewFilmSpeedText.Text) = Val(FileFPSText.Text) Or Not ChangeFilmSpeedCheckBox.Checked Then   ' no speed change
-                  audiommand = " -acodec copy"
+                  audiocommand = " -acodec copy"
                Else
                   ' Audio is retimed by new fps / file fps to stay in step with the video, so 18
                   ' over 30 gives atempo=0.6.
                   If Val(NewFilmSpeedText.Text) / Val(FileFPSText.Text) < 0.5 Then  ' ffmpeg can't support audio smaller then 2
                      MessageBox.Show("Audio speed canot be less than 1/2 original speed." & vbCrLf &
                                      "Defaulting to .5")
-                     FFMpegPath &= " -af ""atempo=.5""" '  Default to .5 speed.
+                     FFMpegArgs &= " -af ""atempo=.5""" '  Default to .5 speed.
                   Else
-                     FFMpegPath &= " -af ""atempo=" & Val(NewFilmSpeedText.Text) / Val(FileFPSText.Text) & """" '  Change speed of audio to match.
+                     FFMpegArgs &= " -af ""atempo=" & Val(NewFilmSpeedText.Text) / Val(FileFPSText.Text) & """" '  Change speed of audio to match.
 
                   End If
 
                   ' Tempo-changed audio cannot be stream copied, so it is re-encoded to MP3.
-                  audiommand = " -acodec libmp3lame"
+                  audiocommand = " -acodec libmp3lame"
                End If
             End If
          Else
             ' An MP3 file is copied as is and other formats are re-encoded to MP3. The audio
             ' player has this file loaded since the text box was filled.
             If UCase(MyAudioPlayer.Media.GetName(MediaName.Extension)) = ".MP3" Then
-               audiommand = " -acodec copy"
+               audiocommand = " -acodec copy"
             Else
-               audiommand = " -acodec libmp3lame"
+               audiocommand = " -acodec libmp3lame"
             End If
          End If
          ' Not going to change fps
          Dim vidcommand As String = "copy"
          ' Any filter, a retimed input, a height change or denoising requires re-encoding.
          ' Otherwise the video stream is copied unchanged.
-         If InStr(FFMpegPath, "-vf") Or InStr(FFMpegPath, "-r ") Or
+         If InStr(FFMpegArgs, "-vf") Or InStr(FFMpegArgs, "-r ") Or
             Not OutputHeight = CInt(FileHText.Text) Or DenoiseCheckBox.Checked Then
             'Need to reencode
             'To make better compatibility with encoder it needs to be copied into batfile.
@@ -397,9 +397,9 @@ Public Class Form1
             If y Mod 2 <> 0 Then
                y -= 1
             End If
-            FFMpegPath &= " -vcodec " & vidcommand & audiommand & " -s " & y & "x" & OutputHeight
+            FFMpegArgs &= " -vcodec " & vidcommand & audiocommand & " -s " & y & "x" & OutputHeight
          Else
-            FFMpegPath &= " -vcodec " & vidcommand & audiommand
+            FFMpegArgs &= " -vcodec " & vidcommand & audiocommand
             ' Keeps the crop's aspect at the chosen height. A 710x520 crop at 480 lines gives
             ' 655.4, which rounds to 655 and becomes 654. -s is added only when the size actually
             ' changes.
@@ -408,9 +408,9 @@ Public Class Form1
                x -= 1
             End If
             ' 5.43
-            If x <> CInt(WidthText.Text) Or OutputHeight <> CInt(HeightText.Text) Then FFMpegPath &= " -s " & x.ToString & "x" & OutputHeight.ToString
+            If x <> CInt(WidthText.Text) Or OutputHeight <> CInt(HeightText.Text) Then FFMpegArgs &= " -s " & x.ToString & "x" & OutputHeight.ToString
          End If
-         FFMpegPath &= " """ & AudioFileName & """"
+         FFMpegArgs &= " """ & OutFile & """"
          ' Deleting a batch file that does not exist yet must not stop the conversion.
          On Error Resume Next
 
@@ -418,22 +418,22 @@ Public Class Form1
          On Error GoTo 0
          ' My computer.FileSystem.DeleteFile do not want to work after call.
 
-         Dim ffbox As StreamWriter
+         Dim BatchWriter As StreamWriter
          ' This method required wo delete file with datadeleted above.
-         ffbox = My.Computer.FileSystem.OpenTextFileWriter(TmpPath & "Film_Crop_Bat.bat", True, New System.Text.UTF8Encoding(False))
+         BatchWriter = My.Computer.FileSystem.OpenTextFileWriter(TmpPath & "Film_Crop_Bat.bat", True, New System.Text.UTF8Encoding(False))
          ' The lines are UTF-8, so cmd is switched to that code page first.
-         ffbox.WriteLine("chcp 65001 > nul")
+         BatchWriter.WriteLine("chcp 65001 > nul")
          ' The batch runs the denoise script, then ffmpeg, then removes the script, then pauses so
          ' the console stays open for reading ffmpeg's output.
          If DenoiseCheckBox.Checked Then
-            ffbox.WriteLine("call """ & Application.StartupPath & "\Denoise\Denoise.bat"" """ & Denoise_Level.SelectedItem & """ """ & FileText.Text & """ """ & AudioFileName & """")
+            BatchWriter.WriteLine("call """ & Application.StartupPath & "\Denoise\Denoise.bat"" """ & Denoise_Level.SelectedItem & """ """ & FileText.Text & """ """ & OutFile & """")
          End If
-         ffbox.WriteLine("""" & Application.StartupPath & "\ffmpeg.exe"" " & FFMpegPath)
+         BatchWriter.WriteLine("""" & Application.StartupPath & "\ffmpeg.exe"" " & FFMpegArgs)
          If DenoiseCheckBox.Checked Then
-            ffbox.WriteLine("del ""%temp%\" & FileName & ".avs""")
+            BatchWriter.WriteLine("del ""%temp%\" & FileName & ".avs""")
          End If
-         ffbox.WriteLine("pause")
-         ffbox.Close()
+         BatchWriter.WriteLine("pause")
+         BatchWriter.Close()
          With Process2.StartInfo
             .FileName = TmpPath & "Film_Crop_Bat.bat"
             ' The .bat runs through the shell in its own visible window, and this method returns
@@ -582,10 +582,10 @@ Public Class Form1
          Dim WebVersion As String =
             Mid$(WebBrowser1.DocumentText, InStr(WebBrowser1.DocumentText, "version:") + 9)
 
-         Dim WebVresions As String() = WebVersion.Split(".")
+         Dim WebVersions As String() = WebVersion.Split(".")
          Dim VersionL As String() = MyVersion.Split(".")
          ' Convert version number to integer value.
-         If CInt(WebVresions(0)) * 1000000 + CInt(WebVresions(1)) * 10000 + CInt(WebVresions(2)) * 100 + CInt(WebVresions(3)) >
+         If CInt(WebVersions(0)) * 1000000 + CInt(WebVersions(1)) * 10000 + CInt(WebVersions(2)) * 100 + CInt(WebVersions(3)) >
             CInt(VersionL(0)) * 1000000 + CInt(VersionL(1)) * 10000 + CInt(VersionL(2)) * 100 + CInt(VersionL(3)) Then
             If vbYes = MsgBox("A new version " & WebVersion & " of Film_Crop is available." & vbCrLf &
                "You are currently running version " & MyVersion & "." & vbCrLf &
