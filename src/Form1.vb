@@ -81,8 +81,7 @@ Public Class Form1
 
       PictureBox1.Size = Panel1.Size
       Me.Height = Panel1.Top + Panel1.Height + Panel2.Height + 50
-      ' 656 matches the form's MinimumSize height.
-      If Me.Height < 656 Then Me.Height = 656
+      If Me.Height < Me.MinimumSize.Height Then Me.Height = Me.MinimumSize.Height
       Me.Text = "Film_Crop " & MyVersion
       CheckForUpdate()
 
@@ -147,7 +146,7 @@ Public Class Form1
             ' panel for 1440x1080 becomes 569 high. PictureBox1 follows in Panel1_SizeChanged.
             Panel1.Height = (Panel1.Width / MyPlayer.Media.VideoSourceSize.Width) * MyPlayer.Media.VideoSourceSize.Height
             Me.Height = Panel1.Top + Panel1.Height + Panel2.Height + 50
-            If Me.Height < 656 Then Me.Height = 656
+            If Me.Height < Me.MinimumSize.Height Then Me.Height = Me.MinimumSize.Height
             BrightnessBar.Value = 0
             SaturationBar.Value = 0
 
