@@ -56,7 +56,6 @@ Partial Class Form1
       Me.Label1 = New System.Windows.Forms.Label()
       Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
       Me.Process2 = New System.Diagnostics.Process()
-      Me.Process1 = New System.Diagnostics.Process()
       Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
       Me.BrightnessBar = New System.Windows.Forms.TrackBar()
       Me.Label11 = New System.Windows.Forms.Label()
@@ -463,16 +462,6 @@ Partial Class Form1
       Me.Process2.StartInfo.StandardOutputEncoding = Nothing
       Me.Process2.StartInfo.UserName = ""
       Me.Process2.SynchronizingObject = Me
-      '
-      'Process1
-      '
-      Me.Process1.StartInfo.Domain = ""
-      Me.Process1.StartInfo.LoadUserProfile = False
-      Me.Process1.StartInfo.Password = Nothing
-      Me.Process1.StartInfo.StandardErrorEncoding = Nothing
-      Me.Process1.StartInfo.StandardOutputEncoding = Nothing
-      Me.Process1.StartInfo.UserName = ""
-      Me.Process1.SynchronizingObject = Me
       '
       'WebBrowser1
       '
@@ -973,7 +962,6 @@ Partial Class Form1
    Friend WithEvents Label1 As Label
    Friend WithEvents OpenFileDialog1 As OpenFileDialog
    Friend WithEvents Process2 As Process
-   Friend WithEvents Process1 As Process
    Friend WithEvents WebBrowser1 As WebBrowser
    Friend WithEvents BrightnessBar As TrackBar
    Friend WithEvents Label14 As Label

@@ -7,12 +7,6 @@ Public Class Form1
    Public MyAudioPlayer As New Player
 
    Private ControlsEnabled As Boolean = True
-   Private VideoStream As Integer = 99
-   Private FileFPS As Decimal = 0
-   Private FileWidth As Integer = 0
-   Private FileHeight As Integer = 0
-   Private FileDuration As Double = 0
-   Private ProcessActive As Boolean = False
    Private OutputHeight As Integer
 
    Private NewControl1 As New Control

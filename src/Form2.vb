@@ -1,7 +1,6 @@
 Public Class Form2
 
     ' Combine Video files into one
-    Public OutExt As String
     Public OutFile As String
     Private FileContextItemTop As Integer
     Private FileContextItem As Label
@@ -17,20 +16,16 @@ Public Class Form2
     End Sub
 
     Private Sub AddFileButton_Click(sender As Object, e As EventArgs) Handles AddFileButton.Click
-        Dim FoldObj As Shell32.Shell
-        Dim FileFldr As Shell32.Folder
         Dim InFile As String
 
 
         OpenFileDialog1.InitialDirectory = My.Settings.LastFolder
         If OpenFileDialog1.ShowDialog = DialogResult.OK And OpenFileDialog1.FileNames.Count > 0 Then
             'Select file(s) to open
-            FoldObj = New Shell32.Shell
 
             InFile = ""
             For Each InFile In OpenFileDialog1.FileNames
                 Cursor = Cursors.WaitCursor
-                FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
                 CreateLabel(InFile)
 
             Next
@@ -97,13 +92,10 @@ Public Class Form2
     End Sub
 
     Private Function GetLength(InFile As String) As String
-        Dim dtl(35)
         Dim FoldObj As Shell32.Shell
         Dim FileFldr As Shell32.Folder
         Dim FileLength As Integer
-        Dim FileName As Integer
         Dim InFileOnly As String
-        Dim DetailName As String
 
         ' This value is returned when the file is not found in its folder.
         GetLength = "00:00"
@@ -111,13 +103,8 @@ Public Class Form2
         FoldObj = New Shell32.Shell
         FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
 
-        ' Detail columns are found by their header text. An index that is not matched stays 0, and
-        ' Name is only recorded if it comes before Length.
+        ' The Length column is found by its header text. An index that is not matched stays 0.
         For i As Integer = 0 To 34
-            DetailName = FileFldr.GetDetailsOf(FileFldr.Items(), i)
-            If FileFldr.GetDetailsOf(FileFldr.Items(), i) = "Name" Then
-                FileName = i
-            End If
             If FileFldr.GetDetailsOf(FileFldr.Items(), i) = "Length" Then
                 FileLength = i
                 Exit For
@@ -136,8 +123,6 @@ Public Class Form2
     End Function
 
     Private Sub FileLabel_Click(sender As Label, e As MouseEventArgs)
-        Dim index As Integer = sender.Top / 25 * 2
-
         If e.Button = MouseButtons.Right Then
             FileLabelForeColor = sender.ForeColor
             FileLabelBackColor = sender.BackColor
@@ -388,18 +373,14 @@ Public Class Form2
         Dim InFiles As String()
 
         InFiles = e.Data.GetData(DataFormats.FileDrop)
-        Dim FoldObj As Shell32.Shell
-        Dim FileFldr As Shell32.Folder
         Dim InFile As String
 
-        FoldObj = New Shell32.Shell
         InFile = ""
 
         For Each InFile In InFiles
             Cursor = Cursors.WaitCursor
             ' Must be a video file
             If InStrRev(InFile, ".") > 0 AndAlso InStr(".mp4,.avi,.m4v,.mkv,.mov,.mpeg,.mpg,.wmv,", Mid(LCase(InFile), InStrRev(InFile, ".")) & ",") Then
-                FileFldr = FoldObj.NameSpace(Mid(InFile, 1, InStrRev(InFile, IO.Path.DirectorySeparatorChar)))
                 CreateLabel(InFile)
             End If
 

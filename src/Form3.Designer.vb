@@ -32,7 +32,6 @@ Partial Class Form3
         Me.VideoDuration = New System.Windows.Forms.Label()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.AudioDuration = New System.Windows.Forms.Label()
-        Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.CombineProcess = New System.Diagnostics.Process()
         Me.AudioFile = New System.Windows.Forms.Label()
@@ -139,11 +138,6 @@ Partial Class Form3
         Me.AudioDuration.TabIndex = 14
         Me.AudioDuration.Text = "Total Audio Duration: 00:00:00"
         Me.ToolTip1.SetToolTip(Me.AudioDuration, "Total Duration Of Files In Collection")
-        '
-        'ContextMenuStrip1
-        '
-        Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
-        Me.ContextMenuStrip1.Size = New System.Drawing.Size(61, 4)
         '
         'SaveFileDialog1
         '
@@ -289,7 +283,6 @@ Partial Class Form3
     Friend WithEvents VideoDuration As Label
     Friend WithEvents OpenFileDialog1 As OpenFileDialog
     Friend WithEvents AudioDuration As Label
-    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
     Friend WithEvents SaveFileDialog1 As SaveFileDialog
     Friend WithEvents CombineProcess As Process
     Friend WithEvents AddToVideo As Button

@@ -8,9 +8,7 @@ Imports PVS.MediaPlayer
 ''' even index, then its length label at the next odd index, with row n at Top = 25 * n.
 ''' </summary>
 Public Class Form3
-    Public OutExt As String
     Public OutFile As String
-    Dim PlistCounter As Integer
     Public MyPlayer3 As New Player
     Private Plist As List(Of String)
     Private TList As List(Of TimeSpan)
@@ -39,13 +37,10 @@ Public Class Form3
         OpenFileDialog1.InitialDirectory = My.Settings.LastAudioFolder
 
         If OpenFileDialog1.ShowDialog = DialogResult.OK And OpenFileDialog1.FileNames.Count > 0 Then
-            Dim objShell As New Shell32.Shell
-            Dim objFolder As Shell32.Folder
             Dim TempString As String = ""
             For Each FilePath In OpenFileDialog1.FileNames
                 TempString = FilePath
                 Me.Cursor = Cursors.WaitCursor
-                objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, Path.DirectorySeparatorChar)))
                 CreateLabel(FilePath)
             Next
             ' The last file picked is loaded for preview.
@@ -94,14 +89,10 @@ Public Class Form3
     End Sub
 
     Private Function GetLength(InFile As String) As String
-        Dim arrHeaders(35) As Object
         Dim objShell As New Shell32.Shell
         Dim objFolder As Shell32.Folder
-        Dim strFileName As String
         Dim item As Object
-        Dim ColumnNumber As Integer
         Dim LengthNumber As Integer
-        Dim NameLength As String
         Dim FoundNameLength As String
         Dim counter As Integer
 
@@ -110,14 +101,8 @@ Public Class Form3
 
         objFolder = objShell.NameSpace(Mid(InFile, 1, InStrRev(InFile, Path.DirectorySeparatorChar)))
 
-        ' Searches the first 35 Shell detail column headers by their English text. The loop stops
-        ' at "Length", so "Name" is only found if its column comes before it.
+        ' Searches the first 35 Shell detail column headers for the English text "Length".
         For counter = 0 To 34
-
-            NameLength = objFolder.GetDetailsOf(objFolder.Items, counter)
-            If objFolder.GetDetailsOf(objFolder.Items, counter) = "Name" Then
-                ColumnNumber = counter
-            End If
 
             If objFolder.GetDetailsOf(objFolder.Items, counter) = "Length" Then
                 LengthNumber = counter
@@ -503,15 +488,10 @@ Public Class Form3
     Private Sub Panel1_DragDrop(sender As Object, e As DragEventArgs) Handles Panel1.DragDrop
         Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Dim FilePath As String
-        Dim objShell As New Shell32.Shell
-        Dim objFolder As Shell32.Folder
-        Dim TempString As String = ""
         For Each FilePath In files
-            TempString = FilePath
             Me.Cursor = Cursors.WaitCursor
             ' Accepts the same extensions as the open dialog filter.
             If InStrRev(FilePath, ".") > 0 AndAlso InStr(".mp3,.wav,.wma,.avi,", Mid(LCase(FilePath), InStrRev(FilePath, ".")) & ",") <> 0 Then
-                objFolder = objShell.NameSpace(Mid(FilePath, 1, InStrRev(FilePath, Path.DirectorySeparatorChar)))
                 CreateLabel(FilePath)
             End If
         Next
