@@ -94,7 +94,7 @@ Public Class Form2
     Private Function GetLength(InFile As String) As String
         Dim FoldObj As Shell32.Shell
         Dim FileFldr As Shell32.Folder
-        Dim FileLength As Integer
+        Dim LengthColumn As Integer
         Dim InFileOnly As String
 
         ' This value is returned when the file is not found in its folder.
@@ -106,7 +106,7 @@ Public Class Form2
         ' The Length column is found by its header text. An index that is not matched stays 0.
         For i As Integer = 0 To 34
             If FileFldr.GetDetailsOf(FileFldr.Items(), i) = "Length" Then
-                FileLength = i
+                LengthColumn = i
                 Exit For
             End If
         Next
@@ -115,8 +115,8 @@ Public Class Form2
         ' The item is matched by its path, since the Name column hides known extensions. Without a
         ' Length column (headers in another language) the default is kept.
         For Each f In FileFldr.Items()
-            If FileLength > 0 AndAlso IO.Path.GetFileName(f.Path) = InFileOnly Then
-                GetLength = FileFldr.GetDetailsOf(f, FileLength)
+            If LengthColumn > 0 AndAlso IO.Path.GetFileName(f.Path) = InFileOnly Then
+                GetLength = FileFldr.GetDetailsOf(f, LengthColumn)
                 Exit For
             End If
         Next
@@ -142,7 +142,7 @@ Public Class Form2
 
     Private Sub CombineButton_Click(sender As Object, e As EventArgs) Handles CombineButton.Click
         Dim TempPath = IO.Path.GetTempPath
-        Dim CombineLable As Label
+        Dim CombineLabel As Label
 
         ' Each row is two labels, so two rows are four controls.
         If Panel1.Controls.Count > 3 Then
@@ -168,13 +168,13 @@ Public Class Form2
                 CombineInput = My.Computer.FileSystem.OpenTextFileWriter(TempPath & "TempFileCombine.txt", True, New System.Text.UTF8Encoding(False))
 
                 'Loop through panel and get names of text files
-                For Each CombineLable In Panel1.Controls
+                For Each CombineLabel In Panel1.Controls
                     ' Only name labels contain a path separator, so length labels are skipped. Files
                     ' are listed in panel order, which is the join order.
-                    If InStr(CombineLable.Text, IO.Path.DirectorySeparatorChar) Then
+                    If InStr(CombineLabel.Text, IO.Path.DirectorySeparatorChar) Then
                         ' In the concat list, each single quote is closed, escaped and reopened so
                         ' paths containing quotes stay intact.
-                        Dim text As String = "file '" & CombineLable.Text.Replace("'", "'\''") & "'"
+                        Dim text As String = "file '" & CombineLabel.Text.Replace("'", "'\''") & "'"
                         CombineInput.WriteLine(text)
                     End If
                 Next

@@ -37,21 +37,21 @@ Public Class Form3
         OpenFileDialog1.InitialDirectory = My.Settings.LastAudioFolder
 
         If OpenFileDialog1.ShowDialog = DialogResult.OK And OpenFileDialog1.FileNames.Count > 0 Then
-            Dim TempString As String = ""
+            Dim LastFile As String = ""
             For Each FilePath In OpenFileDialog1.FileNames
-                TempString = FilePath
+                LastFile = FilePath
                 Me.Cursor = Cursors.WaitCursor
                 CreateLabel(FilePath)
             Next
             ' The last file picked is loaded for preview.
-            LoadAudio(TempString)
+            LoadAudio(LastFile)
             If Panel1.Controls.Count > 0 Then Panel1.ScrollControlIntoView(Panel1.Controls(Panel1.Controls.Count - 1))
 
             ' The folder comes from the first selected file.
             My.Settings.LastAudioFolder = Strings.Left(OpenFileDialog1.FileName, InStrRev(OpenFileDialog1.FileName, Path.DirectorySeparatorChar))
             My.Settings.Save()
         End If
-        UpdateAudioTime()
+        UpdateAudioDuration()
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -92,11 +92,11 @@ Public Class Form3
         Dim objShell As New Shell32.Shell
         Dim objFolder As Shell32.Folder
         Dim item As Object
-        Dim LengthNumber As Integer
-        Dim FoundNameLength As String
+        Dim LengthColumn As Integer
+        Dim InFileOnly As String
         Dim counter As Integer
 
-        ' Kept when no item matches. UpdateAudioTime passes this text to TimeSpan.Parse.
+        ' Kept when no item matches. UpdateAudioDuration passes this text to TimeSpan.Parse.
         GetLength = "00:00"
 
         objFolder = objShell.NameSpace(Mid(InFile, 1, InStrRev(InFile, Path.DirectorySeparatorChar)))
@@ -105,17 +105,17 @@ Public Class Form3
         For counter = 0 To 34
 
             If objFolder.GetDetailsOf(objFolder.Items, counter) = "Length" Then
-                LengthNumber = counter
+                LengthColumn = counter
                 Exit For
             End If
         Next counter
-        FoundNameLength = Mid(InFile, InStrRev(InFile, Path.DirectorySeparatorChar) + 1)
+        InFileOnly = Mid(InFile, InStrRev(InFile, Path.DirectorySeparatorChar) + 1)
 
         ' The item is matched by its path, since the Name column hides known extensions. Without a
         ' Length column (headers in another language) the default is kept.
         For Each item In objFolder.Items
-            If LengthNumber > 0 AndAlso Path.GetFileName(item.Path) = FoundNameLength Then
-                GetLength = objFolder.GetDetailsOf(item, LengthNumber)
+            If LengthColumn > 0 AndAlso Path.GetFileName(item.Path) = InFileOnly Then
+                GetLength = objFolder.GetDetailsOf(item, LengthColumn)
                 Exit For
             End If
         Next
@@ -142,11 +142,11 @@ Public Class Form3
 
         Play.BackgroundImage = My.Resources.play
 
-        UpdateAudioTime()
+        UpdateAudioDuration()
 
     End Sub
 
-    Public Sub UpdateAudioTime()
+    Public Sub UpdateAudioDuration()
 
         Plist = New List(Of String)
         TList = New List(Of TimeSpan)
@@ -177,7 +177,7 @@ Public Class Form3
                 For Each FileItem As Label In Panel1.Controls
                     If FileItem.Top > EmptyTop Then FileItem.Top -= 25
                 Next
-                UpdateAudioTime()
+                UpdateAudioDuration()
                 Exit Sub
             End If
 
@@ -200,8 +200,8 @@ Public Class Form3
             sender.ForeColor = Color.White
             FileContextItemTop = sender.top
             FileContextItem = sender
-            Dim leftClick As Point = New Point(20, 0)
-            FileContext.Show(sender, leftClick)
+            Dim location As Point = New Point(20, 0)
+            FileContext.Show(sender, location)
         Else
             LoadAudio(Panel1.Controls(CNum).Text)
         End If
@@ -228,26 +228,25 @@ Public Class Form3
                 FileIO.FileSystem.DeleteFile(temp & "TempFileCombine.txt")
                 On Error GoTo 0
 
-                Dim sqw2 As System.IO.StreamWriter
-                sqw2 = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.txt", True, New System.Text.UTF8Encoding(False))
+                Dim ListWriter As System.IO.StreamWriter
+                ListWriter = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.txt", True, New System.Text.UTF8Encoding(False))
                 For Each ctl In Panel1.Controls
                     ' Compared case-insensitively because Windows paths are case-insensitive.
                     If UCase(ctl.text) = UCase(OutFile) Then   ' check for output file name the same as input name
                         Me.Cursor = Cursors.Default
                         MsgBox("Output file can not have the same name as an input file.")
-                        sqw2.Close()
+                        ListWriter.Close()
                         Exit Sub
                     End If
 
                     ' Only path labels contain a path separator, so length labels are skipped. A single
                     ' quote is written as '\'' to fit the FFmpeg concat list quoting.
                     If InStr(ctl.Text, Path.DirectorySeparatorChar) Then
-                        ctl = "file '" & ctl.Text.Replace("'", "'\''") & "'"
-                        sqw2.WriteLine(ctl)
+                        ListWriter.WriteLine("file '" & ctl.Text.Replace("'", "'\''") & "'")
                     End If
                 Next
 
-                sqw2.Close()
+                ListWriter.Close()
 
                 ' -safe 0 allows absolute paths in the list. -c copy joins the streams without
                 ' re-encoding, so the inputs need matching formats.
@@ -257,13 +256,13 @@ Public Class Form3
                 FileIO.FileSystem.DeleteFile(temp & "TempFileCombine.bat")
                 On Error GoTo 0
                 'write batch file with contents
-                Dim sqw As System.IO.StreamWriter
-                sqw = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.bat", True, New System.Text.UTF8Encoding(False))
+                Dim BatchWriter As System.IO.StreamWriter
+                BatchWriter = My.Computer.FileSystem.OpenTextFileWriter(temp & "TempFileCombine.bat", True, New System.Text.UTF8Encoding(False))
                 ' The lines are UTF-8, so cmd is switched to that code page first.
-                sqw.WriteLine("chcp 65001 > nul")
+                BatchWriter.WriteLine("chcp 65001 > nul")
                 ' Percent signs are doubled because cmd expands %... in batch files.
-                sqw.WriteLine((Chr(34) & Application.StartupPath & "\ffmpeg.exe" & Chr(34) & " " & Contents).Replace("%", "%%"))
-                sqw.Close()
+                BatchWriter.WriteLine((Chr(34) & Application.StartupPath & "\ffmpeg.exe" & Chr(34) & " " & Contents).Replace("%", "%%"))
+                BatchWriter.Close()
                 With CombineProcess
                     With .StartInfo
                         .FileName = temp & "TempFileCombine.bat"
@@ -331,7 +330,7 @@ Public Class Form3
         ' preview.
         CreateLabel(OutFile)
         LoadAudio(OutFile)
-        UpdateAudioTime()
+        UpdateAudioDuration()
         Me.Cursor = Cursors.Default
 
     End Sub
@@ -465,7 +464,7 @@ Public Class Form3
             End If
         Next
         Panel1.Refresh()
-        UpdateAudioTime()
+        UpdateAudioDuration()
 
     End Sub
 
@@ -495,7 +494,7 @@ Public Class Form3
                 CreateLabel(FilePath)
             End If
         Next
-        UpdateAudioTime()
+        UpdateAudioDuration()
         If Panel1.Controls.Count > 0 Then Panel1.ScrollControlIntoView(Panel1.Controls(Panel1.Controls.Count - 1))
 
         Me.BringToFront()
