@@ -535,19 +535,6 @@ Public Class Form1
       End If
    End Sub
 
-   Private Sub SelectRes()
-      Select Case My.Settings.ResText
-         Case 1080
-            RB1080.Select()
-         Case 720
-            RB720.Select()
-         Case 480
-            RB480.Select()
-         Case Else
-            RBAdjust.Select()
-      End Select
-   End Sub
-
    Private Sub GetOutputHeight()
       Dim x As Control
       For Each x In Panel3.Controls
