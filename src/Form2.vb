@@ -22,7 +22,6 @@ Public Class Form2
         OpenFileDialog1.InitialDirectory = My.Settings.LastFolder
         If OpenFileDialog1.ShowDialog = DialogResult.OK And OpenFileDialog1.FileNames.Count > 0 Then
             'Select file(s) to open
-
             InFile = ""
             For Each InFile In OpenFileDialog1.FileNames
                 Cursor = Cursors.WaitCursor
